@@ -1,0 +1,56 @@
+Partial Class Frm1GL
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MnTipodeCarga As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnVibracionLibre As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnPulso As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnTriangular As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnSenoide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MnArbitraria As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnBaseDatos As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GpBGraficas As System.Windows.Forms.GroupBox
+    Friend WithEvents GBEspectros As System.Windows.Forms.GroupBox
+    Friend WithEvents GpBAnimacionOsc As System.Windows.Forms.GroupBox
+    Friend WithEvents NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DataGrid2 As System.Windows.Forms.DataGridView
+    Friend WithEvents NUDGraficasAct As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents NUDGrafica3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUDGrafica2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUDGrafica1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CbGrafica3 As System.Windows.Forms.ComboBox
+    Friend WithEvents CbGrafica2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CbGrafica1 As System.Windows.Forms.ComboBox
+    Friend WithEvents NUDTamañoOscil As System.Windows.Forms.NumericUpDown
+    Friend WithEvents HScrollBar1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents NUDincremento As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents BotonPlay1 As Botones.BotonPlay
+    Friend WithEvents BotonStop1 As Botones.BotonStop
+    Friend WithEvents BotonPausa1 As Botones.BotonPausa
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents TmEspectros As System.Windows.Forms.Timer
+    Friend WithEvents NUDespectros As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents AparienciaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MnMismaEscala As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DatosDeRespuestaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HabilitarEspectrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BotonStop2 As Botones.BotonStop
+    Friend WithEvents BotonPausa2 As Botones.BotonPausa
+    Friend WithEvents BotonPlay2 As Botones.BotonPlay
+End Class
