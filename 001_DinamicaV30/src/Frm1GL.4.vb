@@ -795,7 +795,7 @@ Partial Public Class Frm1GL
         For i = 1 To MaxGraf
             'Se almacenan las respuestas matemáticas , Respuesta(1) es desplazamiento, respuesta(2) es velocidad y respuesta(3) es aceleracion
             R(i) = Respuestas(5 * (NumeroGrafica(i).value - 1) + TiposGraficas(i).SelectedIndex + 1)
-            RD(i) = Respuestas(5 * (NumeroGrafica(i).value - 1) + 1)
+            RD(i) = Respuestas(5 * (i - 1) + 1)
             titulo(i) = TituloGrafica(TiposGraficas(i).text, NumeroGrafica(i).value)
 
             If MismaEscala = False Then

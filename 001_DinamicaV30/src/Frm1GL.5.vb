@@ -378,8 +378,8 @@ Partial Public Class Frm1GL
         For i = 1 To Osciladores
 
             ' Only response column 1 of each oscillator sets the horizontal scale.
-            If RespMax(CInt(NumeroGrafica(i).value), 1) <> 0 Then
-                FacEscAux(i) = FactorXMinimo / Math.Abs(RespMax(CInt(NumeroGrafica(i).value), 1))
+            If RespMax(i, 1) <> 0 Then
+                FacEscAux(i) = FactorXMinimo / Math.Abs(RespMax(i, 1))
             Else
                 FacEscAux(i) = 0
                 Contador = Contador + 1
@@ -516,6 +516,54 @@ Partial Public Class Frm1GL
         Dim daf As New ClaseEjesReferencia(Pic, X, "= " & Format(AlturaY, "0.00 E00"), puntoXY, "t = " & Format((PosX * deltaT), "0.00"), puntoXYdown)
         EjeX(Tipo) = X
         EjeY(Tipo) = Y
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the layers of the reference lines over the load and the graphs, sized to the
+    ''' graphs right of CoordX, and enables the options that work on them.
+    ''' </summary>
+    Private Sub PosicionCapasEjesSeñal(ByVal visibles As Boolean)
+        For i As Integer = 1 To ColeccionEjesGraf.Count
+            With ColeccionEjesGraf(i)
+                .Visible = visibles
+                .Width = AreaGrafica(i - 1).Width - CoordX
+                .Height = AreaGrafica(i - 1).Height
+                .Location = New Point(CoordX, 0)
+            End With
+        Next
+        MnMostrar.Checked = visibles
+        MnEjesInd.Enabled = visibles
+        MnRespmaximas.Enabled = visibles
+        MnVBasal.Enabled = visibles
+        If visibles Then
+            ' The load's value follows its name; the graphs' values go to their top right corner.
+            puntoCarga = New Point(TextRenderer.MeasureText(NombreCarga, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+            puntoXY = New Point(Capa2PictureBox1.Width - 90, 5)
+            puntoXYdown = New Point(5, AreaGrafica(1).Height - 15)
+            ColocarEjes(EjeX(1), EjeY(1), NUDGraficasAct.Value)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Linked reference lines: the same instant on the load and on every active graph.
+    ''' </summary>
+    Private Sub ColocarEjes(ByVal X As Integer, ByVal Y As Integer, ByVal Graficas As Integer)
+        ColocarEjesCarga(X, Y)
+        For i As Integer = 1 To Graficas
+            ColocarEjesPorGrafica(X, Y, i, ColeccionEjesGraf(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Draws the load in its area, its largest magnitude 5 pixels from the edge, with its name and
+    ''' duration.
+    ''' </summary>
+    Private Sub DibujaSeñalCarga(ByVal nombre As String)
+        Dim FactorCarga As Double
+        AmplitudMaximaCarga()
+        If AmplitudMaxCarga <> 0 Then FactorCarga = ((AreaGrafica(0).Height - 20) / 2 - 5) / Math.Abs(AmplitudMaxCarga)
+        Dim Puntos() As PointF = ArmarPuntos(AreaGrafica(0), 10, DatosGraficaSeñal, FactorCarga, FacEscalaHoriz, maxpuntos)
+        Dim Carga As New GraficarSeñal(AreaGrafica(0), nombre, SeparacionX, 18, Puntos, FactorCarga, Format(Duracion, "0.00"))
     End Sub
 
 End Class

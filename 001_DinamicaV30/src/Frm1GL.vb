@@ -195,6 +195,52 @@ Partial Public Class Frm1GL
 
 #End Region
 
+    ''' <summary>
+    ''' Creates the dialogs, the drawing layers, the collections and the arrays of up to three
+    ''' oscillators and graphs, with their initial colours, sizes and counters.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+
+        FormLeerArchivo = New FrmLeerArchivo
+        FormSenoide = New FrmSenoide
+        FormEspectros = New FrmEspectros
+
+        ReDim AreaGrafica(3), AreaOscilador(3), CapaOscilador(3), CapaAnimacionSeñal(3), CapaVbasal(3), BtmpGraf(3), BtmpEsp(3)
+        Capa2PictureBox1 = New PictureBox
+        Capa2PictureBox2 = New PictureBox
+        Capa2PictureBox3 = New PictureBox
+        Capa2Carga = New PictureBox
+        CapaEjeEspectro1 = New PictureBox
+        CapaEjeEspectro2 = New PictureBox
+        CapaEjeEspectro3 = New PictureBox
+
+        TiposGraficas = New Collection
+        NumeroGrafica = New Collection
+        ColleccionEjesEsp = New Collection
+        ColeccionEjesGraf = New Collection
+        ColeccionTipoCarga = New Collection
+
+        ReDim R(3), RD(3), Rr(3), Er(3), Rtemp(3), Factor(3), titulo(3), EjeX(3), EjeY(3), NumFv(3), XejesEspectros(3)
+        ReDim AnclarEjes(3), AnclarEjesEspectros(3)
+        Grueso = New Integer() {1, 1, 1, 1}
+        LapizGrafica = New Color() {Color.Blue, Color.Blue, Color.DarkGreen, Color.DarkRed}
+        CCenOsc = New Color() {Color.Empty, Color.LightGreen, Color.LightSkyBlue, Color.LightSalmon}
+        CExtOsc = New Color() {Color.Empty, Color.DarkGreen, Color.DarkBlue, Color.DarkRed}
+
+        X1 = 670
+        Y = 660
+        AlturaGraf = (Y - 280) / 4
+        SeparacionX = 50
+        NumOscil = NUD.Value
+        n = 1
+        m = 1
+        p = 1
+
+        AddHandler Load, AddressOf Form1GL_Load
+        AddHandler FormClosing, AddressOf Frm1GL_FormClosing
+    End Sub
+
     'Form reemplaza a Dispose para limpiar la lista de componentes.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -134,7 +134,7 @@ Public Class FrmMostrar
             .Title = version & "Guardar Respuesta como archivo de Texto"
             .FileName = "Respuesta"
             .Filter = "Text files (*.txt)|*.txt"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         ImprimirRespuesta(SaveFileDialog1.FileName, Maxpuntos, DeltaT, NumOscil)
     End Sub

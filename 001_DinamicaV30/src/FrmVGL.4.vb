@@ -3,6 +3,22 @@ Partial Public Class FrmVGL
 
 #Region "Dibujar"
 
+    ''' <summary>
+    ''' Draws the load in its area, its largest magnitude 5 pixels from the edge, with its name and
+    ''' duration. The horizontal scale of every graph, and the grid of one second unless another
+    ''' was chosen, come from the load's points.
+    ''' </summary>
+    Private Sub DibujaSeñal()
+        Dim FactorCarga As Double
+        FacEscalaHoriz = (AreaGrafica(0).Width - CoordX) / (maxpuntos - 1)
+        If CalcularSx Then SeparacionX = FacEscalaHoriz / deltaT
+        AmplitudMaximaCarga()
+        If AmplitudMaxCarga <> 0 Then FactorCarga = ((AreaGrafica(0).Height - 20) / 2 - 5) / Math.Abs(AmplitudMaxCarga)
+        Dim Puntos() As PointF = ArmarPuntos(AreaGrafica(0), 10, DatosGraficaSeñal, FactorCarga, FacEscalaHoriz, maxpuntos)
+        Dim Carga As New GraficarSeñal(AreaGrafica(0), NombreCarga, SeparacionX, 20, Puntos, FactorCarga, Format(Duracion, "0.00"))
+        puntoCarga = New Point(TextRenderer.MeasureText(NombreCarga, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+    End Sub
+
     Private Sub DibujaRespuestas(ByVal graficas As Integer, ByVal RespModal As Boolean)
 
         DibujarAreasGraficas()
@@ -597,6 +613,25 @@ Partial Public Class FrmVGL
         EjeX = X
         EjeY = Y
 
+    End Sub
+
+    ''' <summary>
+    ''' Linked reference lines: the same instant on the load and on every active graph.
+    ''' </summary>
+    Private Sub ColocarEjes(ByVal X As Integer, ByVal Y As Integer, ByVal Graficas As Integer)
+        ColocarEjesCarga(X, Y)
+        For i As Integer = 1 To Graficas
+            CoordenadaTextoAmplitud(i, titulo(i))
+            ColocarEjesPorGrafica(X, Y, i, ColeccionEjesGraf(i + 1))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The value read on graph Grafica goes just after its title, and the time at its bottom left.
+    ''' </summary>
+    Private Sub CoordenadaTextoAmplitud(ByVal Grafica As Integer, ByVal Titulo As String)
+        puntoXY = New Point(TextRenderer.MeasureText(Titulo, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+        puntoXYdown = New Point(5, AreaGrafica(Grafica).Height - 15)
     End Sub
 
 #End Region

@@ -143,6 +143,51 @@ Partial Public Class FrmVGL
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer
 
+    ''' <summary>
+    ''' Creates the dialogs, the drawing layers, the collections and the arrays of the load and up
+    ''' to four graphs, with their initial colours, sizes, numbering and counters.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+
+        FormLeerArchivo = New FrmLeerArchivo
+        FormSenoide = New FrmSenoide
+        FormTipoXhi = New FrmTipoAmortiguamiento
+        FormEspectros = New FrmEspectros
+
+        ReDim AreaGrafica(4), BtmpGraf(4), R(4), Rr(4), Factor(4), titulo(4), AnclarEjes(4)
+        AreaOscilador = New PictureBox
+        CapaOscilador = New PictureBox
+        CapaLineaReferenciaSeñal1 = New PictureBox
+        CapaLineaReferenciaSeñal2 = New PictureBox
+        CapaLineaReferenciaSeñal3 = New PictureBox
+        CapaLineaReferenciaSeñal4 = New PictureBox
+        CapaLineaReferenciaCarga = New PictureBox
+
+        TiposGraficas = New Collection
+        NumeroGrafica = New Collection
+        ColeccionEjesGraf = New Collection
+        ColeccionTipoCarga = New Collection
+
+        Grueso = New Integer() {1, 1, 1, 1, 1}
+        LapizGrafica = New Color() {Color.Blue, Color.Blue, Color.DarkGreen, Color.DarkRed, Color.DarkViolet}
+
+        X1 = 540
+        Y = 635
+        SeparacionX = 50
+        ' The arrow shown at first, FlechaDown2, stands for this numbering.
+        Flecha = "Arriba"
+        EjeX = -1
+        VerEspectros = True
+        n = 1
+        m = 1
+        p = 1
+        q1 = 1
+
+        AddHandler Load, AddressOf FrmVGL_Load
+        AddHandler FormClosing, AddressOf FrmVGL_FormClosing
+    End Sub
+
 #End Region
 
     'Form overrides dispose to clean up the component list.

@@ -6,6 +6,11 @@ Public Class FrmVerRespuestas
     Dim Maxpuntos As Integer
     Dim DeltaT As Single
     Dim ObjetoData As ClaseValidacion
+    ''' <summary>
+    ''' Row 1: levels of the table by quantity; row 2: modes of the modal table; row 3: levels of
+    ''' the shears. Each table starts with the first ones, in columns 1 to 5.
+    ''' </summary>
+    Dim Valores(,) As Integer = {{0, 0, 0, 0, 0, 0}, {0, 1, 2, 3, 4, 5}, {0, 1, 2, 3, 4, 5}, {0, 1, 2, 3, 4, 5}}
 
     Public Sub New(ByVal MaxPuntos As Integer, ByVal DeltaT As Single)
 

@@ -116,6 +116,17 @@ Public Class GraficarSeñal
         Dim Marcador5 As New TextoHorizontal(NumLineas, CInt(pic.Height / 2), Sy, Mapa, texto, CoordX)
     End Sub
 
+    ''' <summary>
+    ''' Adds one segment to the bitmap kept from an earlier drawing and shows it, so a curve grows
+    ''' step by step.
+    ''' </summary>
+    Sub New(ByVal pic As PictureBox, ByVal Btmp As Bitmap, ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, ByVal ColorLapiz As Color, ByVal Grueso As Integer)
+        Dim Mapa As Graphics = Graphics.FromImage(Btmp)
+        Mapa.DrawLine(New Pen(ColorLapiz, Grueso), X1, Y1, X2, Y2)
+        pic.Image = Btmp
+        pic.Refresh()
+    End Sub
+
 #End Region
 
 #Region "Rutinas"

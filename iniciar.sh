@@ -1,0 +1,7 @@
+#!/bin/bash
+# Builds the program and starts it on a virtual display (Xvfb) under Mono.
+cd "$(dirname "$0")"
+. .ci/instalar.sh || exit 1
+dotnet build 001_DinamicaV30/src/DinamicaV30.vbproj -nologo -v q || exit 1
+cd 001_DinamicaV30/src/bin/Debug/net48
+MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono DinamicaV30.exe
