@@ -42,7 +42,8 @@ Module Ayudas
                     Mensajes.Add(CStr(Campo(Ventana, "msgbox_text")))
                     Ventana.DialogResult = DialogResult.OK
                 ElseIf Pendientes.Count > 0 Then
-                    Pendientes.Dequeue()(Ventana)
+                    ' Run after this tick, so the timer answers the windows the answer opens.
+                    Ventana.BeginInvoke(Pendientes.Dequeue(), Ventana)
                 End If
             End If
         Next
@@ -60,14 +61,35 @@ Module Ayudas
     End Function
 
     ''' <summary>
-    ''' Answers a file dialog with the path given, as a user types it and presses Abrir or Guardar.
+    ''' Answers Mono's file dialog with the path given, as a user types it and presses Abrir or
+    ''' Guardar.
     ''' </summary>
-    Public Function Archivo(ByVal Dialogo As FileDialog, ByVal Ruta As String) As Action(Of Form)
+    Public Function Archivo(ByVal Ruta As String) As Action(Of Form)
         Return Sub(Ventana)
+                   Dim Dialogo As Object = Campo(Ventana, "owner")
                    CType(Campo(Dialogo, "fileNameComboBox"), ComboBox).Text = Ruta
                    CType(Campo(Dialogo, "openSaveButton"), Button).PerformClick()
                End Sub
     End Function
+
+    ''' <summary>
+    ''' Lets the program's message loop run, with its timers, until Condicion holds or Segundos pass.
+    ''' </summary>
+    Public Function Esperar(ByVal Condicion As Func(Of Boolean), Optional ByVal Segundos As Double = 10) As Boolean
+        Dim Fin As Date = Date.Now.AddSeconds(Segundos)
+        Do Until Condicion() OrElse Date.Now > Fin
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+        Return Condicion()
+    End Function
+
+    ''' <summary>
+    ''' A click on a control that has no PerformClick, such as the program's image buttons.
+    ''' </summary>
+    Public Sub Pulsar(ByVal Control As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Control, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>
     ''' Starts the main window, as the program does, and opens one of its windows from Menu.
