@@ -624,7 +624,7 @@ Partial Public Class Frm1GL
 
             'La segunda condicion es para dibujar cuando los espectros se realicen sin animación
             'Con el valor PlayEspectros=true indica que los dibuje por pasos    
-            If BotonPlay2.Enabled = False Then
+            If RunPlay = True Then
                 DibujarEspectrosPorpasos(p - 1)
                 cargardatos()
                 DatosPreliminaresRespuesta(NUDGraficasAct.Value, True)
