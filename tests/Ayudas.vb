@@ -36,6 +36,8 @@ Module Ayudas
     End Sub
 
     Private Sub Reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Reloj.Tick
+        ' A dialog closed since is forgotten: the windows keep their dialogs and may show them again.
+        Atendidos.RemoveWhere(Function(Ventana) Not Ventana.Visible)
         For Each Ventana As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
             If Ventana.Modal AndAlso Ventana.Visible AndAlso Atendidos.Add(Ventana) Then
                 If Ventana.GetType.Name = "MessageBoxForm" Then

@@ -38,7 +38,7 @@ Partial Class FrmEspectroPiso
         'FrmEspectroPiso
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.Maroon
         Me.ClientSize = New System.Drawing.Size(180, 180)
         Me.Controls.Add(Me.PictureBox1)

@@ -72,10 +72,10 @@ Public Class FrmEspectros
 
     Private Sub BtnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAceptar.Click
         Dim Bloques As Integer = CInt(NUDGrupos.Value)
-        Ti = CSng(TbPeriodoInicial.Text)
-        Tf = CSng(TbPeriodoFinal.Text)
-        Intervalo = CSng(TbIntervalo.Text)
-        If Ti <= 0 Or Intervalo <= 0 Or Tf <= Ti Then
+        Dim Inicial As Single = CSng(TbPeriodoInicial.Text)
+        Dim Final As Single = CSng(TbPeriodoFinal.Text)
+        Dim Paso As Single = CSng(TbIntervalo.Text)
+        If Inicial <= 0 Or Paso <= 0 Or Final <= Inicial Then
             MsgBox("Los periodos y el intervalo deben ser mayores que CERO, y el periodo final mayor que el inicial", MsgBoxStyle.Exclamation, version)
             Exit Sub
         End If
@@ -89,6 +89,11 @@ Public Class FrmEspectros
                 Exit Sub
             End If
         Next
+        ' Set only now, so that a refused entry keeps the periods last accepted (FrmVGL reads them
+        ' when a mass is clicked).
+        Ti = Inicial
+        Tf = Final
+        Intervalo = Paso
         ' The small allowance keeps a final period that the interval reaches exactly.
         Puntos = CInt(Math.Floor((Tf - Ti) / Intervalo + 0.001)) + 1
         ReDim Lista(Puntos)

@@ -20,7 +20,7 @@ Partial Public Class FrmVGL
             Dim Valoresp() As Double = A.ValoresMaximos
 
             For i = 1 To 4
-                PuntosEspPiso(q1)(i)(p) = Valoresp(i)
+                PuntosEspPiso(q1)(i)(p) = Abs(Valoresp(i))
             Next
             p += 1
 
@@ -52,7 +52,7 @@ Partial Public Class FrmVGL
         Dim Espectro_Max As Single = A.ValorMaximoAbsoluto
         ' The 180-pixel width spans the period range; for example, periods 0 to 3 give FEH = 60
         ' pixels per unit.
-        FEH = 180 / (FormEspectros.PeriodoFinal - FormEspectros.PeriodoInical)
+        FEH = 180 / (ListaPuntosEsp(ListaPuntosEsp.Length - 1) - ListaPuntosEsp(1))
         ' The largest absolute value of series 4 is mapped to 130 pixels; for example, a peak of
         ' -2.6 gives FEV = 50. A zero peak gives FEV = 0 and a flat line.
         If Espectro_Max <> 0.0 Then
