@@ -53,7 +53,7 @@ Public Class TablasVGLPruebas
                               Dialogo = v
                               accion(v)
                           End Sub),
-             Sub(Guardar) Archivo(CType(Campo(Dialogo, "_SaveFileDialog1"), FileDialog), Ruta)(Guardar))
+             Archivo(Ruta))
         If Falla IsNot Nothing Then Throw Falla
     End Sub
 
