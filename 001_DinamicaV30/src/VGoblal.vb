@@ -54,7 +54,7 @@ Partial Public Class FrmVGL
         ' pixels per unit.
         FEH = 180 / (ListaPuntosEsp(ListaPuntosEsp.Length - 1) - ListaPuntosEsp(1))
         ' The largest absolute value of series 4 is mapped to 130 pixels; for example, a peak of
-        ' -2.6 gives FEV = 50. A zero peak gives FEV = 0 and a flat line.
+        ' 2.6 gives FEV = 50. A zero peak gives FEV = 0 and a flat line.
         If Espectro_Max <> 0.0 Then
             FEV = 130 / Abs(Espectro_Max)
         Else : FEV = 0
