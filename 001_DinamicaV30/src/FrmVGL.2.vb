@@ -16,6 +16,7 @@ Partial Public Class FrmVGL
             EstableceNUD_GL()
             ColocarMenus(False, False, True)
             ActivarControles(True)
+            NUDModos.Maximum = NUDGL.Value
             NUDModos.Value = NUDGL.Value
             Me.CbGrafica1.SelectedIndex = 0
             CbGrafica2.SelectedIndex = 1
@@ -149,10 +150,14 @@ Partial Public Class FrmVGL
             ' Fila is the 0-based grid row. On rejection the cell is reset to the stored value and
             ' nothing is recalculated.
             If ValidarTyXhi(e.ColumnIndex, e.RowIndex, sender.CurrentCell.FormattedValue) = True Then
+                ' With Coef set, showing the computed damping binds the grid again, which commits
+                ' the edit being ended once more; Activar is off so that commit is no new change.
+                Activar = False
                 ObtenerProp()
                 If Coef = True Then
                     CalcularXhi()
                 End If
+                Activar = True
                 RedibujarModos()
             End If
         End If

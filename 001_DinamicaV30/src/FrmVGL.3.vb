@@ -370,12 +370,12 @@ Partial Public Class FrmVGL
         End If
 
         If sender Is MnRun Then
-            ProcesoCalculado = True
             MenuDesbloquear = True
             MenuRun = False
             ' Damping must satisfy 0 < Xhi < 1 before computing. On failure, Return skips
             ' ColocarMenus, so the menus keep their earlier state.
             If ValidarValoresXhi() Then
+                ProcesoCalculado = True
                 CalcularRespuestas()
                 DibujaRespuestas(NUDGraficasAct.Value, ChBRespuestaModos.Checked)
                 DibujaSeñal()
