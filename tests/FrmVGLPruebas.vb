@@ -345,6 +345,24 @@ Public Class FrmVGLPruebas
     End Sub
 
     <Fact>
+    Public Sub VeinticincoNivelesIgualesDanLosPeriodosYModosDeLaFormaCerrada()
+        Ventana.NUDGL.Value = 25
+        ' w_n = 2 √(k/m) sin((2n - 1) π / (4N + 2)), with modes orthogonal to one another.
+        For n = 1 To 25
+            Assert.Equal(Math.PI / (10 * Math.Sin((2 * n - 1) * Math.PI / 102)), Tvgl(n), 9)
+        Next
+        For Each Par In {(1, 25), (12, 13), (24, 25)}
+            Dim Producto As Double, Norma1 As Double, Norma2 As Double
+            For i = 1 To 25
+                Producto += Fi(i, Par.Item1) * Fi(i, Par.Item2)
+                Norma1 += Fi(i, Par.Item1) ^ 2
+                Norma2 += Fi(i, Par.Item2) ^ 2
+            Next
+            Assert.Equal(0, Producto / Math.Sqrt(Norma1 * Norma2), 9)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub NumeroDeModosNoPasaDeLosNivelesYUnModoMueveElEdificioEnSuForma()
         Ventana.NUDModos.UpButton()
         Assert.Equal(6D, Ventana.NUDModos.Value)
