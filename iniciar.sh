@@ -1,7 +1,9 @@
 #!/bin/bash
-# Builds the program and starts it on a virtual display (Xvfb) under Mono.
+# Builds the program and starts it on a virtual display (Xvfb) under Mono, with xchm as the viewer
+# of its help file.
 cd "$(dirname "$0")"
+EXTRAS=xchm
 . .ci/instalar.sh || exit 1
 dotnet build 001_DinamicaV30/src/DinamicaV30.vbproj -nologo -v q || exit 1
 cd 001_DinamicaV30/src/bin/Debug/net48
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono DinamicaV30.exe
+MONO_IOMAP=all MONO_HELP_VIEWER=xchm xvfb-run -a -s "-screen 0 1280x1024x24" mono DinamicaV30.exe

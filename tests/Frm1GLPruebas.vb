@@ -209,4 +209,19 @@ Public Class Frm1GLPruebas
         Principal.Mn1GL.PerformClick()
         Assert.IsType(Of Frm1GL)(Principal.ActiveMdiChild)
     End Sub
+
+    <Fact>
+    Public Sub AyudaAbreElArchivoDeAyudaEnElVisor()
+        Dim Visor As String = IO.Path.Combine(IO.Path.GetTempPath, "visor.sh"), Abierto As String = Visor & ".txt"
+        IO.File.WriteAllText(Visor, "#!/bin/sh" & vbLf & "echo ""$1"" > " & Abierto & vbLf)
+        Process.Start("chmod", "+x " & Visor).WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Visor)
+        Usar(Sub() Ventana.MnAyuda.PerformClick())
+        Assert.True(Esperar(Function() IO.File.Exists(Abierto)))
+        Assert.Empty(Mensajes)
+        Assert.Equal("Ayuda.chm", IO.File.ReadAllText(Abierto).Trim)
+        Assert.True(IO.File.Exists("Ayuda.chm"))
+        IO.File.Delete(Abierto)
+        IO.File.Delete(Visor)
+    End Sub
 End Class
