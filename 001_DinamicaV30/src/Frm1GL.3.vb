@@ -494,6 +494,7 @@ Partial Public Class Frm1GL
                 End If
                 FileClose(1)
             Catch ex As Exception
+                FileClose(1)
                 MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
             End Try
         End If
@@ -520,7 +521,7 @@ Partial Public Class Frm1GL
                 End If
                 FileClose(1)
             Catch ex As Exception
-
+                FileClose(1)
             End Try
         End If
 

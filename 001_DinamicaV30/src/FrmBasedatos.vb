@@ -222,8 +222,7 @@ Public Class FrmBasedatos
         ' becomes the file name on Aceptar.
         CargarBaseDatos()
         If VerificaNombre(NuevoTexto) = False Then
-            LBSeñales.Items.Insert(LBSeñales.SelectedIndex, NuevoTexto)
-            LBSeñales.Items.Remove(LBSeñales.SelectedItem)
+            LBSeñales.Items(LBSeñales.SelectedIndex) = NuevoTexto
         End If
     End Sub
 

@@ -134,6 +134,7 @@ Partial Public Class FrmVGL
 
                 FileClose(1)
             Catch ex As Exception
+                FileClose(1)
                 MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
 
             End Try
@@ -168,7 +169,7 @@ Partial Public Class FrmVGL
 
                 FileClose(1)
             Catch ex As Exception
-
+                FileClose(1)
             End Try
 
         End If
