@@ -57,7 +57,7 @@ Public Class CargasPruebas
                                        ByVal ParamArray Siguientes() As Action(Of Form)) As Action(Of Form)()
         Dim Dialogo As FrmLeerArchivo = CType(Campo(Ventana, "FormLeerArchivo"), FrmLeerArchivo)
         Dim Mostrado As Action(Of Form) = Sub(f) AddHandler Dialogo.Shown, Sub() Luego(Respuesta)(Dialogo)
-        Return {Mostrado, Archivo(Dialogo.OFDialog1, Ruta)}.Concat(Siguientes).ToArray
+        Return {Mostrado, Archivo(Ruta)}.Concat(Siguientes).ToArray
     End Function
 
     ''' <summary>
@@ -105,12 +105,12 @@ Public Class CargasPruebas
     ''' </summary>
     Private Function Guardar(ByVal Pasos As Action(Of FrmBasedatos)) As Action(Of Form)()
         Return Arbitraria(Ventana1GL, Datos, Leer(2, 2, True),
-                          Luego(Sub(f)
+                          Sub(f)
                                     Dim Dialogo As FrmBasedatos = CType(f, FrmBasedatos)
                                     Dialogo.BtPasatodos.PerformClick()
                                     Dialogo.LBSeñales.SelectedIndex = 1
                                     Pasos(Dialogo)
-                                End Sub))
+                                End Sub)
     End Function
 
     ''' <summary>
@@ -120,12 +120,12 @@ Public Class CargasPruebas
     Private Function VerRegistros(ByVal Registro As String, ByVal Pasos As Action(Of FrmBasedatos)) As String
         Dim Propiedades As String = ""
         Usar(Sub() Ventana1GL.MnVerRegistros.PerformClick(),
-             Luego(Sub(f)
+             Sub(f)
                        Dim Dialogo As FrmBasedatos = CType(f, FrmBasedatos)
                        Dialogo.LBRegistros.SelectedItem = Registro
                        Propiedades = Dialogo.LbPropiedades.Text
                        Pasos(Dialogo)
-                   End Sub))
+                   End Sub)
         Return Propiedades
     End Function
 
@@ -167,7 +167,7 @@ Public Class CargasPruebas
         Usar(Sub() Ventana1GL.MnPulso.PerformClick())
         Dim Abierto As New List(Of Boolean)
         Usar(Sub() Ventana1GL.MnSenoide.PerformClick(),
-             Luego(Sub(f)
+             Sub(f)
                  Dim Dialogo As FrmSenoide = CType(f, FrmSenoide)
                  Dialogo.TbAmplitud.Text = "0"
                  Dialogo.BtnAceptar.PerformClick()
@@ -180,7 +180,7 @@ Public Class CargasPruebas
                  Dialogo.BtnAceptar.PerformClick()
                  Abierto.Add(Dialogo.Visible)
                  Dialogo.BtnCancelar.PerformClick()
-             End Sub))
+             End Sub)
 
         Assert.Equal({True, True, True}, Abierto)
         Assert.Equal(3, Mensajes.Count)
