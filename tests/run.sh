@@ -6,7 +6,8 @@ cd "$(dirname "$0")/.."
 dotnet build tests/DinamicaV30.Tests.vbproj -nologo -v q || exit 1
 PAQUETES_NUGET=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 cd tests/bin/Debug/net48
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$PAQUETES_NUGET/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" DinamicaV30.Tests.dll -noshadow | tee resultado.txt
+# A home of its own, so Mono's file dialogs start from no folder remembered by an earlier run.
+HOME=$(mktemp -d) MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono "$PAQUETES_NUGET/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" DinamicaV30.Tests.dll -noshadow | tee resultado.txt
 RESUMEN=$(grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*" resultado.txt)
 [ -n "$RESUMEN" ] || { echo "0 passed, 1 failed"; exit 1; }
 set -- $(echo "$RESUMEN" | tr -dc '0-9 ')

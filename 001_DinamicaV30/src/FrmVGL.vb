@@ -158,6 +158,7 @@ Partial Public Class FrmVGL
         ReDim AreaGrafica(4), BtmpGraf(4), R(4), Rr(4), Factor(4), titulo(4), AnclarEjes(4)
         AreaOscilador = New PictureBox
         CapaOscilador = New PictureBox
+        CapaVbasal = New PictureBox
         CapaLineaReferenciaSeñal1 = New PictureBox
         CapaLineaReferenciaSeñal2 = New PictureBox
         CapaLineaReferenciaSeñal3 = New PictureBox
