@@ -19,8 +19,6 @@ Public Class FondoEspectro
     End Sub
 
     Public Sub New(ByVal pic As PictureBox, ByVal Btmp As Bitmap, ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single)
-        Graphics.FromImage(Btmp).DrawLine(lapiz, X1, Y1, X2, Y2)
-        pic.Image = Btmp
-        pic.Refresh()
+        Dim Segmento As New GraficarSeñal(pic, Btmp, X1, Y1, X2, Y2, lapiz.Color, CInt(lapiz.Width))
     End Sub
 End Class

@@ -537,7 +537,7 @@ Partial Public Class Frm1GL
         MnVBasal.Enabled = visibles
         If visibles Then
             ' The load's value follows its name; the graphs' values go to their top right corner.
-            puntoCarga = New Point(TextRenderer.MeasureText(NombreCarga, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+            puntoCarga = TrasTitulo(NombreCarga)
             puntoXY = New Point(Capa2PictureBox1.Width - 90, 5)
             puntoXYdown = New Point(5, AreaGrafica(1).Height - 15)
             ColocarEjes(EjeX(1), EjeY(1), NUDGraficasAct.Value)

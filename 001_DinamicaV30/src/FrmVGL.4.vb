@@ -16,7 +16,7 @@ Partial Public Class FrmVGL
         If AmplitudMaxCarga <> 0 Then FactorCarga = ((AreaGrafica(0).Height - 20) / 2 - 5) / Math.Abs(AmplitudMaxCarga)
         Dim Puntos() As PointF = ArmarPuntos(AreaGrafica(0), 10, DatosGraficaSeñal, FactorCarga, FacEscalaHoriz, maxpuntos)
         Dim Carga As New GraficarSeñal(AreaGrafica(0), NombreCarga, SeparacionX, 20, Puntos, FactorCarga, Format(Duracion, "0.00"))
-        puntoCarga = New Point(TextRenderer.MeasureText(NombreCarga, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+        puntoCarga = TrasTitulo(NombreCarga)
     End Sub
 
     Private Sub DibujaRespuestas(ByVal graficas As Integer, ByVal RespModal As Boolean)
@@ -630,7 +630,7 @@ Partial Public Class FrmVGL
     ''' The value read on graph Grafica goes just after its title, and the time at its bottom left.
     ''' </summary>
     Private Sub CoordenadaTextoAmplitud(ByVal Grafica As Integer, ByVal Titulo As String)
-        puntoXY = New Point(TextRenderer.MeasureText(Titulo, New Font("Arial", 8, FontStyle.Bold)).Width + 5, 5)
+        puntoXY = TrasTitulo(Titulo)
         puntoXYdown = New Point(5, AreaGrafica(Grafica).Height - 15)
     End Sub
 

@@ -108,6 +108,16 @@ Module ModuloGeneral
         Return Tipo & " " & Numero
     End Function
 
+    Private FuenteTitulo As New Font("Arial", 8, FontStyle.Bold)
+
+    ''' <summary>
+    ''' Where a value read on a graph goes, on the layer that starts at CoordX: just after the
+    ''' graph's title, which is written 5 pixels right of CoordX.
+    ''' </summary>
+    Public Function TrasTitulo(ByVal Titulo As String) As Point
+        Return New Point(TextRenderer.MeasureText(Titulo, FuenteTitulo).Width + 5, 5)
+    End Function
+
     ''' <summary>
     ''' m = k / w², with w = 2π / T of each oscillator.
     ''' </summary>
