@@ -41,14 +41,6 @@ Public Class CargasPruebas
     End Function
 
     ''' <summary>
-    ''' Runs the answer once the timer that gave it is done, so the message boxes it opens are
-    ''' answered as well.
-    ''' </summary>
-    Private Shared Function Luego(ByVal Respuesta As Action(Of Form)) As Action(Of Form)
-        Return Sub(f) f.BeginInvoke(New Action(Sub() Respuesta(f)))
-    End Function
-
-    ''' <summary>
     ''' Answers Arbitraria of that window, then the forms that follow. Mono shows FrmLeerArchivo as
     ''' modal while its Load opens the file dialog, so it comes first and is answered once shown;
     ''' the file dialog gets the path.
@@ -56,7 +48,7 @@ Public Class CargasPruebas
     Private Shared Function Arbitraria(ByVal Ventana As Form, ByVal Ruta As String, ByVal Respuesta As Action(Of Form),
                                        ByVal ParamArray Siguientes() As Action(Of Form)) As Action(Of Form)()
         Dim Dialogo As FrmLeerArchivo = CType(Campo(Ventana, "FormLeerArchivo"), FrmLeerArchivo)
-        Dim Mostrado As Action(Of Form) = Sub(f) AddHandler Dialogo.Shown, Sub() Luego(Respuesta)(Dialogo)
+        Dim Mostrado As Action(Of Form) = Sub(f) AddHandler Dialogo.Shown, Sub() Respuesta(Dialogo)
         Return {Mostrado, Archivo(Ruta)}.Concat(Siguientes).ToArray
     End Function
 

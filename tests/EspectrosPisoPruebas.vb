@@ -73,11 +73,8 @@ Public Class EspectrosPisoPruebas
                  Periodos.TbPeriodoInicial.Text = "0.5"
                  Periodos.TbPeriodoFinal.Text = "0"
                  Periodos.TbIntervalo.Text = "0.5"
-                 ' After this answer returns, so that the timer of Usar accepts the message.
-                 Periodos.BeginInvoke(Sub()
-                                          Periodos.BtnAceptar.PerformClick()
-                                          Periodos.BtnCancelar.PerformClick()
-                                      End Sub)
+                 Periodos.BtnAceptar.PerformClick()
+                 Periodos.BtnCancelar.PerformClick()
              End Sub)
         Assert.Equal({"Los periodos y el intervalo deben ser mayores que CERO, y el periodo final mayor que el inicial"}, Mensajes)
         Assert.Same(Calculados, Campo(Ventana, "PuntosEspPiso"))

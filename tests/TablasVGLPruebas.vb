@@ -25,20 +25,19 @@ Public Class TablasVGLPruebas
     End Sub
 
     ''' <summary>
-    ''' An answer that runs accion on the dialog once it shows, outside the timer that answers it
-    ''' (so the dialogs and messages accion opens are answered too), then closes the dialog.
+    ''' An answer that runs accion on the dialog, keeping what fails for the test, then closes the
+    ''' dialog.
     ''' </summary>
     Private Function Dentro(Of T As Form)(ByVal accion As Action(Of T)) As Action(Of Form)
-        Return Sub(Dialogo) Dialogo.BeginInvoke(New MethodInvoker(
-            Sub()
-                Try
-                    accion(CType(Dialogo, T))
-                Catch ex As Exception
-                    Falla = ex
-                Finally
-                    Dialogo.Close()
-                End Try
-            End Sub))
+        Return Sub(Dialogo)
+                   Try
+                       accion(CType(Dialogo, T))
+                   Catch ex As Exception
+                       Falla = ex
+                   Finally
+                       Dialogo.Close()
+                   End Try
+               End Sub
     End Function
 
     ''' <summary>
