@@ -180,14 +180,21 @@ Public Class Frm1GLPruebas
         Usar(Sub() Ventana.MnPulso.PerformClick())
         Usar(Sub() Ventana.MnDefinirK.PerformClick(),
              Sub(f)
-                 Dim Definir As FrmDefineK = CType(f, FrmDefineK)
-                 Definir.DataGridView1.Item(3, 0).Value = "4"
-                 Assert.Equal(Format(4 / (2 * Math.PI) ^ 2, "0.00E00"), Definir.DataGridView1.Item(4, 0).Value)
-                 Definir.BtAceptar.PerformClick()
+                 Dim Tabla As DataGridView = CType(f, FrmDefineK).DataGridView1
+                 ' Typed into the K cell of oscillator 2, then of oscillator 1, and committed as Return does.
+                 For Each Fila In {1, 0}
+                     Tabla.CurrentCell = Tabla.Item(3, Fila)
+                     Tabla.BeginEdit(True)
+                     Tabla.EditingControl.Text = CStr(9 - 5 * Fila)
+                     Tabla.EndEdit()
+                 Next
+                 Assert.Equal({"4.00E00", Format(4 / Math.PI ^ 2, "0.00E00")}, {Tabla.Item(3, 1).Value, Tabla.Item(4, 1).Value})
+                 Assert.Equal(Format(9 / (2 * Math.PI) ^ 2, "0.00E00"), Tabla.Item(4, 0).Value)
+                 CType(f, FrmDefineK).BtAceptar.PerformClick()
              End Sub)
-        Assert.Equal(4.0F, K1GL(1))
-        Assert.Equal(4 / (2 * Math.PI) ^ 2, M1GL(1), 5)
-        Assert.Equal(4 * RX1(301), CType(Respuestas(5), Double())(301), 10)
+        Assert.Equal(4.0F, K1GL(2))
+        Assert.Equal(4 / Math.PI ^ 2, M1GL(2), 5)
+        Assert.Equal(4 * RX2(301), CType(Respuestas(10), Double())(301), 10)
     End Sub
 
     <Fact>

@@ -114,7 +114,11 @@ Public Class FrmDefineK
 
     Private Sub DataGridView1_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         If Activar Then     ' solo si la variable es True
+            ' Binding the grid again commits the edit being ended once more; Activar is off so
+            ' that commit is no new change.
+            Activar = False
             CargarDatos()
+            Activar = True
         End If
     End Sub
 
