@@ -296,7 +296,27 @@ Public Class CargasPruebas
         Assert.Equal({"CargasPrueba C-1", "CargasPrueba C-2"}, Nombres)
         Assert.Empty(IO.Directory.GetFiles(Registros, "CargasPrueba*"))
 
+        ' Pasar todos (here from FrmVGL) refuses the name of a stored record too, and moves the
+        ' other column.
+        Dim Existente As String = IO.Path.Combine(Registros, "CargasPrueba C-1.txt")
+        IO.File.WriteAllLines(Existente, {"0.02", "300", "g"}.Concat(Enumerable.Repeat("7", 300)))
+        Nombres.Clear()
+        Usar(Sub() VentanaVGL.MnArbitraria.PerformClick(), Arbitraria(VentanaVGL, Datos, Leer(2, 2, True),
+             Sub(f)
+                 Dim Dialogo As FrmBasedatos = CType(f, FrmBasedatos)
+                 Dialogo.BtPasatodos.PerformClick()
+                 Nombres.AddRange(Dialogo.LBSeñales.Items.Cast(Of String))
+                 Dialogo.BtnAceptar.PerformClick()
+             End Sub))
+        Assert.Equal({"Ya existe un registro con ese nombre, ¿desea sustituirlo?"}, Mensajes)
+        Assert.Equal({"CargasPrueba C-2"}, Nombres)
+        Assert.Equal("7", IO.File.ReadAllLines(Existente)(3))
+        Assert.True(IO.File.Exists(IO.Path.Combine(Registros, "CargasPrueba C-2.txt")))
+
         IO.File.WriteAllLines(IO.Path.Combine(Registros, "CargasPrueba malo.txt"), {"hola", "mundo"})
+        ' A time step of zero, and fewer values than the points declared.
+        IO.File.WriteAllLines(IO.Path.Combine(Registros, "CargasPrueba cero.txt"), {"0", "300", "g"}.Concat(Enumerable.Repeat("1", 300)))
+        IO.File.WriteAllLines(IO.Path.Combine(Registros, "CargasPrueba corto.txt"), {"0.02", "300", "g"}.Concat(Enumerable.Repeat("1", 100)))
         Dim Propiedades As String = VerRegistros("CargasPrueba malo",
             Sub(Dialogo)
                 Renombrar(Dialogo, Dialogo.MnCambiarNombre2, "_TextBox2", "Sintetico")
@@ -317,6 +337,16 @@ Public Class CargasPruebas
             Usar(Sub() Lista.SelectedItem = "Sintetico")
             Assert.Empty(Mensajes)
             Assert.Equal(1000, Señal(Ventana).Length - 1)
+            ' A refused record leaves the loaded signal, its time step and its points as they were.
+            For Each Registro In {"CargasPrueba cero", "CargasPrueba corto"}
+                Usar(Sub() Lista.SelectedItem = Registro)
+                Assert.Equal({"No se puede cargar la señal debido a un error en el registro "}, Mensajes)
+                Assert.Equal(1000, Señal(Ventana).Length - 1)
+                Assert.Equal({0.01F, 1000.0F}, {CType(Campo(Ventana, "deltaT"), Single), CType(Campo(Ventana, "maxpuntos"), Integer)})
+            Next
         Next
+        VerRegistros("CargasPrueba corto", Sub(Dialogo) Dialogo.BtnSeleccionar.PerformClick())
+        Assert.Equal(1000, Señal(Ventana1GL).Length - 1)
+        Assert.Equal(1000, CType(Campo(Ventana1GL, "maxpuntos"), Integer))
     End Sub
 End Class

@@ -110,6 +110,12 @@ Public Class Frm1GLPruebas
         Ventana.MnVBasal.PerformClick()
         Assert.True(Privado(Of PictureBox())("CapaVbasal")(3).Visible)
         Assert.False(Privado(Of PictureBox())("CapaVbasal")(1).Visible)
+        ' V basal turned off while two oscillators are shown stays off on graph 3 when the third
+        ' oscillator is shown again.
+        Ventana.NUD.Value = 2
+        Ventana.MnVBasal.PerformClick()
+        Ventana.NUD.Value = 3
+        Assert.False(Privado(Of PictureBox())("CapaVbasal")(3).Visible)
     End Sub
 
     <Fact>

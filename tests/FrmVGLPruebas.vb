@@ -363,6 +363,21 @@ Public Class FrmVGLPruebas
     End Sub
 
     <Fact>
+    Public Sub ElBalanceoAislaUnaFilaSinAcoplesYConservaLosValoresPropios()
+        ' Row 1 of K·M⁻¹ has no off-diagonal term, so balanc swaps it with row 2 before the
+        ' reduction; the triangular matrix keeps its diagonal as eigenvalues.
+        Dim Niveles As Integer = NGL
+        NGL = 2
+        Try
+            Dim Valores() As Double = EigenVal({{0, 0, 0}, {0, 2.5, 0}, {0, 1, 3.25}}, {{0, 0, 0}, {0, 1, 0}, {0, 0, 1}})
+            Assert.Equal(2.5, Valores(1), 9)
+            Assert.Equal(3.25, Valores(2), 9)
+        Finally
+            NGL = Niveles
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NumeroDeModosNoPasaDeLosNivelesYUnModoMueveElEdificioEnSuForma()
         Ventana.NUDModos.UpButton()
         Assert.Equal(6D, Ventana.NUDModos.Value)

@@ -16,5 +16,6 @@ Public Class ClaseDibujoVbasal1
         mapa.DrawString("V = " & Format(V, "0.00E00"), fuenteN, Brushes.DarkBlue, 5, Base - 20)
         mapa.DrawString("M = " & Format(M, "0.00E00") & "   K = " & Format(K, "0.00E00"), fuenteN, Brushes.Black, 5, 25)
         pic.Image = Imagen
+        mapa.Dispose()
     End Sub
 End Class

@@ -17,11 +17,13 @@ Public Class ClaseEjesReferencia
         ' Assigning the image before drawing still shows the lines, because the PictureBox
         ' repaints after this constructor returns.
         pic.Image = Picture1        'Copia el bitmap a la pantalla
+        g.Dispose()
         ' From here on, all drawing goes into the bitmap rather than straight to the screen.
         g = Graphics.FromImage(Picture1)    'Obtiene los graficos en el bitmap
         g.DrawLine(Pens.DarkBlue, Me.X, 0, Me.X, pic.Height)
         ValorPantalla(g, XYup.X, XYup.Y, TextUp)
         ValorPantalla(g, XYdown.X, XYdown.Y, TextDown)
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -37,11 +39,13 @@ Public Class ClaseEjesReferencia
         Dim g As Graphics
         g = pic.CreateGraphics      'Obtiene el area de dibujo del picture
         pic.Image = Picture1        'Copia el bitmap a la pantalla
+        g.Dispose()
         g = Graphics.FromImage(Picture1)    'Obtiene los graficos en el bitmap
         g.DrawLine(Pens.DarkBlue, Me.X, 0, Me.X, pic.Height)
         g.DrawLine(Pens.DarkBlue, 0, Me.Y, pic.Width, Me.Y)
         ValorPantalla(g, XYup.X, XYup.Y, TextUp)
         ValorPantalla(g, XYdown.X, XYdown.Y, TextDown)
+        g.Dispose()
     End Sub
     ''' <summary>
     ''' The text is drawn in bold black Arial 8, and (x1, y1) is its top-left corner.
@@ -51,5 +55,8 @@ Public Class ClaseEjesReferencia
         Dim fnBold As New Font("Arial", 8, FontStyle.Bold)
         Dim btPlot As New SolidBrush(Color.Black)
         mapa.DrawString(Texto, fnBold, Brushes.Black, x1, y1)
+        fnFont.Dispose()
+        fnBold.Dispose()
+        btPlot.Dispose()
     End Sub
 End Class

@@ -135,11 +135,10 @@ Public Class ClaseValidacion
 
         'revision de que no se repita algun valor igual 
         If RepetirValor Then
-            ' Repeats are only looked for across the cells of the same row. CInt rounds, so in
-            ' non-integer columns 2.5 is compared as 2.
+            ' Repeats are only looked for across the numeric cells of the same row.
             For colum = 0 To DataGrid.ColumnCount - 1
                 ' The cell being edited is skipped, since it still holds its previous value.
-                If CInt(DatoValor) = DataGrid.Item(colum, e.RowIndex).Value AndAlso colum <> e.ColumnIndex Then
+                If IsNumeric(DataGrid.Item(colum, e.RowIndex).Value) AndAlso CDbl(DatoValor) = DataGrid.Item(colum, e.RowIndex).Value AndAlso colum <> e.ColumnIndex Then
                     e.Cancel = True
                     MensajeError("No se pueden repetir los valores en la tabla", e.RowIndex)
                     DataGrid.CancelEdit()

@@ -33,7 +33,7 @@ Module EigenValores
         Const SQRDX As Double = RADIX * RADIX
         Dim last, i, j As Integer
         Dim s, r, g, c As Double
-        Dim f As Integer
+        Dim f As Double
         Dim scale(NGL) As Double
         Dim Mi As Integer = 1
 
@@ -127,17 +127,17 @@ F1200:
     End Sub
     '-------------------------------------------------------------------------------- lista
     Public Sub balanc900(ByVal Mi As Integer, ByVal ji As Integer, ByVal E() As Double, ByVal aa(,) As Double)
-        Dim j, temp As Integer
-        Dim h, i As Integer
+        Dim j As Integer, temp As Double
+        Dim h As Integer
         E(Mi) = 1 * ji
         If ji <> Mi Then
             For j = 1 To Ki
-                temp = aa(j, i)
-                aa(j, i) = aa(j, Mi)
+                temp = aa(j, ji)
+                aa(j, ji) = aa(j, Mi)
                 aa(j, Mi) = temp
             Next
             For j = h To NGL
-                temp = aa(i, j)
+                temp = aa(ji, j)
                 aa(ji, j) = aa(Mi, j)
                 aa(Mi, j) = temp
             Next

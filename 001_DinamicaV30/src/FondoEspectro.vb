@@ -15,7 +15,9 @@ Public Class FondoEspectro
 
     Public Sub New(ByVal pic As PictureBox, ByVal texto As String, ByVal Sx As Integer, ByVal Sy As Integer, ByVal Puntos() As PointF)
         Dim Fondo As New FondoOscilador(pic, texto, Sx, Sy)
-        Graphics.FromImage(pic.Image).DrawLines(lapiz, Puntos)
+        Dim Mapa As Graphics = Graphics.FromImage(pic.Image)
+        Mapa.DrawLines(lapiz, Puntos)
+        Mapa.Dispose()
     End Sub
 
     Public Sub New(ByVal pic As PictureBox, ByVal Btmp As Bitmap, ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single)

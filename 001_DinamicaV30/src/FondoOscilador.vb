@@ -41,6 +41,7 @@ Public Class FondoOscilador
         dibujaColumna(mapa, CInt(pic.Width / 2), tamaño)
         dibujamasa(mapa, CInt(pic.Width / 2), tamaño)
         dibujaLineasEscala(mapa, tamaño)
+        mapa.Dispose()
     End Sub
     Public Sub New(ByVal pic As PictureBox, ByVal tamaño As Integer, ByVal ColorCentro As Color, _
                   ByVal ColorExt As Color, ByVal Posx As Double, ByVal N As Integer, ByVal despl As Double)
@@ -56,6 +57,7 @@ Public Class FondoOscilador
         mapa.DrawString("D[" & N & "]= " & Format(despl, "0.0E+00"), fuenteN, Brushes.DarkRed, pic.Width - 5, 4, formato)
         dibujaColumna(mapa, Me.Posx, tamaño)
         dibujamasa(mapa, Me.Posx, tamaño)
+        mapa.Dispose()
     End Sub
     Public Sub New(ByVal pic As PictureBox, ByVal texto As String, _
                    ByVal Sx As Integer, ByVal Sy As Integer)
@@ -71,12 +73,14 @@ Public Class FondoOscilador
 
         dibujafondo(mapa)
         dibujaPestaña(mapa, texto)
+        mapa.Dispose()
     End Sub
 
     Private Function CreaAreaDibujo(ByVal Pic As PictureBox) As Graphics
         Dim Imagen As New Bitmap(Pic.Width, Pic.Height)
         Dim Mapa As Graphics = Pic.CreateGraphics
         Pic.Image = Imagen
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(Imagen)
         Return Mapa
     End Function
@@ -142,6 +146,8 @@ Public Class FondoOscilador
         'Se realiza el fill del circulo, en el ellipse solo se define el contorno
         mapa.FillPath(BrochaCircle, caminoCircle)
         mapa.DrawEllipse(lapiz1, rectCircle)
+        BrochaCircle.Dispose()
+        caminoCircle.Dispose()
     End Sub
     Private Sub dibujaColumna(ByVal mapa As Graphics, ByVal X As Double, ByVal Diam As Integer)
         Dim lapizColumn As New Pen(ColorExt, 8)
@@ -158,6 +164,7 @@ Public Class FondoOscilador
         PuntoConst = New PointF(PuntoInferior.X + Dx - y, PuntoInferior.Y - Dy - t)
         PC = New PointF() {PuntoSuperior, PuntoConst, PuntoInferior}
         mapa.DrawCurve(lapizColumn, PC)
+        lapizColumn.Dispose()
     End Sub
     Private Sub dibujaLineasEscala(ByVal mapa As Graphics, ByVal tamaño As Integer)
         ' A value of 100 maps to half the width less 5 px and half the mass. For example, width

@@ -32,6 +32,7 @@ Public Class FondoOsciladorVGL
         Dim mapa As Drawing.Graphics
         mapa = pic.CreateGraphics
         pic.Image = mapabase
+        mapa.Dispose()
         mapa = Drawing.Graphics.FromImage(mapabase)
         MitadAncho = pic.Width \ 2
         ' Number of lines on each side of the centre. Example: width 400 and Sx 30 give 200 \ 30 =
@@ -39,6 +40,7 @@ Public Class FondoOsciladorVGL
         NumLineas = MitadAncho \ Sx
         dibujafondo(mapa)
         dibujaPestaña(mapa, 0)
+        mapa.Dispose()
     End Sub
     ''' <summary>
     ''' Deformed building. Puntos(i+1) is the horizontal offset of mass i from the centre, and
@@ -56,6 +58,7 @@ Public Class FondoOsciladorVGL
         mapabase = New Drawing.Bitmap(pic.Width, pic.Height)
         mapa = pic.CreateGraphics
         pic.Image = mapabase
+        mapa.Dispose()
         mapa = Graphics.FromImage(mapabase)
         ReDim pos(nGL)
         For i = 0 To nGL - 1
@@ -90,6 +93,7 @@ Public Class FondoOsciladorVGL
             End If
         Next
         mapa.DrawString(Texto, fuenteN, Brushes.DarkRed, pic.Width - 10, 4, formato)
+        mapa.Dispose()
     End Sub
     ''' <summary>
     ''' Undeformed building at the centre, with scale lines at ±ValorX.
@@ -108,6 +112,7 @@ Public Class FondoOsciladorVGL
         mapabase = New Drawing.Bitmap(pic.Width, pic.Height)
         mapa = pic.CreateGraphics
         pic.Image = mapabase
+        mapa.Dispose()
         mapa = Graphics.FromImage(mapabase)
         For i = 0 To nGL - 1
             If i = nGL - 1 Then
@@ -121,6 +126,7 @@ Public Class FondoOsciladorVGL
         Next
         mapa.DrawString(Texto, fuenteN, Brushes.DarkRed, pic.Width - 10, 4, formato)
         dibujaLineasEscala(mapa, ValorX)
+        mapa.Dispose()
     End Sub
     Private Sub dibujafondo(ByVal mapa As Graphics)
         With mapa
@@ -169,6 +175,8 @@ Public Class FondoOsciladorVGL
         pathBrush.SurroundColors = {ColorExt}
         mapa.FillPath(pathBrush, path)
         mapa.DrawEllipse(lapiz1, rect)
+        pathBrush.Dispose()
+        path.Dispose()
     End Sub
     Private Sub dibujaColumna(ByVal mapa As Graphics, ByVal X1 As Double, ByVal Y1 As Double, ByVal X2 As Double, ByVal Y2 As Double)
         Dim pLapiz As Pen
@@ -194,6 +202,7 @@ Public Class FondoOsciladorVGL
         CoorPC2 = New PointF(X1, PosComuY)
         CoorPC3 = New PointF(X1, Y1)
         mapa.DrawBezier(pLapiz, CoorPC, CoorPC1, CoorPC2, CoorPC3)
+        pLapiz.Dispose()
     End Sub
     Private Sub dibujaLineasEscala(ByVal mapa As Graphics, ByVal ValorX As Integer)
         ' Pixels per unit, so that ValorX = 100 puts the line where a mass edge sits 5 px from the

@@ -25,5 +25,9 @@ Public Class Pestaña
         mapa.DrawPolygon(lapizGris, puntos)
         mapa.FillPolygon(brochaGrisTrans, puntos)
         mapa.DrawPolygon(lapizRojo, puntos)
+        brochaGrisTrans.Dispose()
+        lapizRojo.Dispose()
+        brochaGris.Dispose()
+        lapizGris.Dispose()
     End Sub
 End Class

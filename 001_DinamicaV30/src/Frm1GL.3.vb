@@ -390,6 +390,7 @@ Partial Public Class Frm1GL
     End Sub
 
     Private Sub MenuTipoCarga(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnTipodeCarga.Click, MnVibracionLibre.Click, MnPulso.Click, MnTriangular.Click, MnSenoide.Click, MnArbitraria.Click, MnBaseDatosCombo.SelectedIndexChanged, MnVerRegistros.Click
+        Dim Dt As Single, Puntos As Integer, Señal() As Double
 
         If sender Is MnTipodeCarga Then
             ' The list of stored records is rebuilt every time the load menu opens.
@@ -477,17 +478,19 @@ Partial Public Class Frm1GL
                 ' The record file holds deltaT, the number of points, a label, then that many load
                 ' values.
                 FileOpen(1, PathRegistros & "\Registros\" & MnBaseDatosCombo.Text & ".txt", OpenMode.Input)
-                Input(1, deltaT)
+                ' Read into Dt, Puntos and Señal, so a refused record leaves the loaded signal whole.
+                Input(1, Dt)
                 ' A non positive time step rejects the record before the point count is read.
-                If deltaT <= 0 Then
+                If Dt <= 0 Then
                     MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
                 Else
-                    Input(1, maxpuntos)
+                    Input(1, Puntos)
                     Input(1, Etiqueta)
-                    ReDim DatosGraficaSeñal(maxpuntos)
-                    For i = 1 To maxpuntos
-                        Input(1, DatosGraficaSeñal(i))
+                    ReDim Señal(Puntos)
+                    For i = 1 To Puntos
+                        Input(1, Señal(i))
                     Next
+                    deltaT = Dt : maxpuntos = Puntos : DatosGraficaSeñal = Señal
                     CondIniciales(MnBaseDatosCombo.Text)
                     Entrar(MnBaseDatosCombo.Text)
                     ActivarChecked(MnBaseDatos.Text)
@@ -505,16 +508,17 @@ Partial Public Class Frm1GL
             frmbasedatos1.ShowDialog()
             Try
                 FileOpen(1, PathRegistros & "\Registros\" & frmbasedatos1.ArchivoSeleccionado & ".txt", OpenMode.Input)
-                Input(1, deltaT)
-                If deltaT <= 0 Then
+                Input(1, Dt)
+                If Dt <= 0 Then
                     MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
                 Else
-                    Input(1, maxpuntos)
+                    Input(1, Puntos)
                     Input(1, Etiqueta)
-                    ReDim DatosGraficaSeñal(maxpuntos)
-                    For i = 1 To maxpuntos
-                        Input(1, DatosGraficaSeñal(i))
+                    ReDim Señal(Puntos)
+                    For i = 1 To Puntos
+                        Input(1, Señal(i))
                     Next
+                    deltaT = Dt : maxpuntos = Puntos : DatosGraficaSeñal = Señal
                     CondIniciales(MnBaseDatosCombo.Text)
                     Entrar(frmbasedatos1.ArchivoSeleccionado)
                     ActivarChecked(MnBaseDatos.Text)

@@ -120,6 +120,7 @@ Partial Public Class Frm1GL
             DatosPreliminaresRespuesta(NUDGraficasAct.Value, False)
             Dim Mostrar As New FrmMostrar(maxpuntos, deltaT, NumOscil)
             Mostrar.ShowDialog()
+            Mostrar.Dispose()
 
         ElseIf sender Is ContextMenu1.Items(5) Then
 
@@ -255,6 +256,7 @@ Partial Public Class Frm1GL
             End If
 
         End If
+        frmPropiedades.Dispose()
 
     End Sub
 
@@ -403,9 +405,10 @@ Partial Public Class Frm1GL
 
     Private Sub MnTamañoOrig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnTamañoOrig.Click
 
-        ' Only X1 and Y are reset here; AlturaGraf keeps its last value.
+        ' The graph height goes back with X1 and Y, as MnAjustar sets it.
         X1 = 670
         Y = 660
+        AlturaGraf = (Y - 280) / 4
         DibujarAreaCarga()
 
     End Sub
@@ -478,9 +481,10 @@ Partial Public Class Frm1GL
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
 
-        ' Each tick draws the segment from n to n + 1, so Rr must hold index n + 1. n advances by
-        ' NUDincremento: a step of 5 from 1 visits 1, 6, 11… and stops at the first n ≥ maxpuntos.
+        ' Each tick draws the segment from n to the next point drawn, n + NUDincremento or the last
+        ' one: a step of 5 from 1 visits 1, 6, 11… and stops at the first n ≥ maxpuntos.
         If n < maxpuntos Then
+            Dim Siguiente As Integer = Math.Min(n + NUDincremento.Value, maxpuntos)
 
             Dim Animacion As FondoOscilador
             For i As Decimal = 1 To NUD.Value
@@ -489,7 +493,7 @@ Partial Public Class Frm1GL
 
             Dim GraficarSeñal1 As GraficarSeñal
             For i As Decimal = 1 To NUDGraficasAct.Value
-                GraficarSeñal1 = New GraficarSeñal(AreaGrafica(i), BtmpGraf(i), Rr(i)(n).X, Rr(i)(n).Y, Rr(i)(n + 1).X, Rr(i)(n + 1).Y, LapizGrafica(i), Grueso(i))
+                GraficarSeñal1 = New GraficarSeñal(AreaGrafica(i), BtmpGraf(i), Rr(i)(n).X, Rr(i)(n).Y, Rr(i)(Siguiente).X, Rr(i)(Siguiente).Y, LapizGrafica(i), Grueso(i))
             Next
 
             n += NUDincremento.Value

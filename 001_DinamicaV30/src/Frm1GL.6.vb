@@ -224,7 +224,8 @@ Partial Public Class Frm1GL
     End Function
 
     Private Sub ApagarTodas()
-        For i = 1 To Me.NumOscil
+        ' Every graph's layer, since graphs may outnumber the oscillators shown.
+        For i = 1 To 3
             Me.CapaVbasal(i).Visible = False
         Next
     End Sub

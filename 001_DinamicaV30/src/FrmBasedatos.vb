@@ -86,6 +86,8 @@ Public Class FrmBasedatos
 
     Private Sub BtPasaUno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtPasaUno.Click
         Try
+            ' No row of LBSeñales is skipped by the repeat check: the column keeps no name there.
+            LBSeñales.ClearSelected()
             ' True means the name is rejected; each check shows its own message, and only the
             ' first failing one shows.
             If VerificaNombre(LBColumnas.SelectedItem) = False Then
@@ -105,14 +107,20 @@ Public Class FrmBasedatos
 
     Private Sub BtPasatodos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtPasatodos.Click
 
-        ' Always takes item 0 because each pass removes it; the loop runs Count + 1 times, and the
-        ' last pass throws on the empty list and is absorbed.
+        ' Takes item j, which each pass removes unless its name is refused, as BtPasaUno refuses
+        ' it; the loop runs Count + 1 times, and the last pass throws past the list and is absorbed.
+        Dim j As Integer = 0
+        LBSeñales.ClearSelected()
         For i = 0 To LBColumnas.Items.Count
             Try
-                LBSeñales.Items.Add(LBColumnas.Items.Item(0))
-                ControlSeñales(1, 0)
-                LBColumnas.Items.Remove(LBColumnas.Items.Item(0))
-                LBSeñales.Enabled = True
+                If VerificaNombre(LBColumnas.Items.Item(j)) Then
+                    j += 1
+                Else
+                    LBSeñales.Items.Add(LBColumnas.Items.Item(j))
+                    ControlSeñales(1, j)
+                    LBColumnas.Items.Remove(LBColumnas.Items.Item(j))
+                    LBSeñales.Enabled = True
+                End If
             Catch ex As Exception
 
             End Try

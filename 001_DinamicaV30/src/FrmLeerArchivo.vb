@@ -187,6 +187,8 @@ Public Class FrmLeerArchivo
 
                 Catch ex As Exception When Err.Number = 13
 
+                    ' The row that failed is not counted before the 50-point check.
+                    Longitudes(CInt(M)) = colnum - 1
                     VerificarDatosCapturados()
 
                     If ArchivoCorrecto Then
@@ -198,7 +200,6 @@ Public Class FrmLeerArchivo
                             ArchivoCorrecto = False
 
                         End If
-                        Longitudes(CInt(M)) = colnum - 1
 
                     ElseIf colnum - 1 > 0 Then
 

@@ -59,11 +59,16 @@ Public Class FrmOpciones
         Dim G2D As Graphics = pic2.CreateGraphics
         Dim pluma As New Pen(ColorLapiz, G)
 
+        ' The sample line shown before is only kept in pic2.
+        If pic2.Image IsNot Nothing Then pic2.Image.Dispose()
         pic2.Image = Bmp
+        G2D.Dispose()
         G2D = Graphics.FromImage(Bmp)
 
         ' A Height of 19 gives 9.5, which CInt rounds to 10.
         G2D.DrawLine(pluma, 0, CInt(pic2.Height / 2), pic2.Width, CInt(pic2.Height / 2))
+        G2D.Dispose()
+        pluma.Dispose()
     End Sub
 
     Private Sub NUDGrueso_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUDGrueso.ValueChanged

@@ -26,6 +26,8 @@ Public Class FrmSenoide
     End Function
 
     Private Sub FrmSenoide_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Reset on every showing, so closing by the title bar reports no signal.
+        ArchivoEncontrado = False
         TextBox.Clear()
         TextBox.Add(TbDeltaT) : TextBox.Add(TbDuracion) : TextBox.Add(TbPeriodo)
         Dim Validacion As ClaseValidacion

@@ -3,6 +3,7 @@ Partial Public Class FrmVGL
 
 
     Private Sub MenuTipodeCarga(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnTriangular.Click, MnSenoide.Click, MnPulso.Click, MnVibracionLibre.Click, MnArbitraria.Click, MnTipodeCarga.Click, MnVerRegistros.Click, MnBaseDatosCombo.SelectedIndexChanged
+        Dim Dt As Single, Puntos As Integer, Señal() As Double
 
         ' Stops the animation before the signal is replaced, because Timer1 indexes the response
         ' arrays up to maxpuntos.
@@ -108,22 +109,24 @@ Partial Public Class FrmVGL
                 ' value per point. File number 1 is shared with the other record path.
                 FileOpen(1, PathRegistros + "\Registros\" + MnBaseDatosCombo.Text + ".txt", OpenMode.Input)
 
-                Input(1, deltaT)
+                ' Read into Dt, Puntos and Señal, so a refused record leaves the loaded signal whole.
+                Input(1, Dt)
                 ' A non-positive step is rejected before anything else is read, because Duracion
                 ' and the pixel/second conversions scale by deltaT.
-                If deltaT <= 0 Then
+                If Dt <= 0 Then
                     MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
 
                 Else
 
-                    Input(1, maxpuntos)
+                    Input(1, Puntos)
                     Input(1, Etiqueta)
 
 
-                    ReDim DatosGraficaSeñal(maxpuntos)
-                    For i = 1 To maxpuntos
-                        Input(1, DatosGraficaSeñal(i))
+                    ReDim Señal(Puntos)
+                    For i = 1 To Puntos
+                        Input(1, Señal(i))
                     Next
+                    deltaT = Dt : maxpuntos = Puntos : DatosGraficaSeñal = Señal
                     CondIniciales(MnBaseDatosCombo.Text)
                     Entrar(MnBaseDatosCombo.Text)
                     ' Checks the stored-records menu entry rather than the record name, so
@@ -149,18 +152,19 @@ Partial Public Class FrmVGL
             Try
                 FileOpen(1, PathRegistros + "\Registros\" + FLeerBasedatos.ArchivoSeleccionado + ".txt", OpenMode.Input)
 
-                Input(1, deltaT)
-                If deltaT <= 0 Then
+                Input(1, Dt)
+                If Dt <= 0 Then
                     MsgBox("No se puede cargar la señal debido a un error en el registro ", MsgBoxStyle.Exclamation, version)
                 Else
 
-                    Input(1, maxpuntos)
+                    Input(1, Puntos)
                     Input(1, Etiqueta)
 
-                    ReDim DatosGraficaSeñal(maxpuntos)
-                    For i = 1 To maxpuntos
-                        Input(1, DatosGraficaSeñal(i))
+                    ReDim Señal(Puntos)
+                    For i = 1 To Puntos
+                        Input(1, Señal(i))
                     Next
+                    deltaT = Dt : maxpuntos = Puntos : DatosGraficaSeñal = Señal
                     CondIniciales(MnBaseDatosCombo.Text)
                     Entrar(FLeerBasedatos.ArchivoSeleccionado)
                     ActivarChecked(MnBaseDatos.Text)
@@ -272,6 +276,7 @@ Partial Public Class FrmVGL
         If sender Is MnDatosRespuesta Then
             Dim NewVerRespuesta As New FrmVerRespuestas(maxpuntos, deltaT)
             NewVerRespuesta.ShowDialog()
+            NewVerRespuesta.Dispose()
         End If
 
 
@@ -319,6 +324,7 @@ Partial Public Class FrmVGL
             DibujaSeñal()
 
         End If
+        AparienciaGrafica.Dispose()
     End Sub
 
     Private Sub SubMenuDesplegableLineasRef(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnMostrarLineas.Click, _
@@ -583,12 +589,13 @@ Partial Public Class FrmVGL
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        ' The drawing reads point n+1, so n must stay below maxpuntos. Each tick advances n by
-        ' NUDincremento.
+        ' The drawing reads point n + NUDincremento, or the last one, so n must stay below
+        ' maxpuntos. Each tick advances n by NUDincremento.
         If n < maxpuntos Then
+            Dim Siguiente As Integer = Math.Min(n + NUDincremento.Value, maxpuntos)
             DibujarOsciladorPorPasos(FactorEscala, n, Flecha)
             For i = 1 To NUDGraficasAct.Value
-                Dim DibujaCurva As New GraficarSeñal(AreaGrafica(i), BtmpGraf(i), Rr(i)(n).X, Rr(i)(n).Y, Rr(i)(n + 1).X, Rr(i)(n + 1).Y, LapizGrafica(i), Grueso(i))
+                Dim DibujaCurva As New GraficarSeñal(AreaGrafica(i), BtmpGraf(i), Rr(i)(n).X, Rr(i)(n).Y, Rr(i)(Siguiente).X, Rr(i)(Siguiente).Y, LapizGrafica(i), Grueso(i))
             Next
             n = n + NUDincremento.Value
         Else

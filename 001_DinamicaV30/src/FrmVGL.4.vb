@@ -260,7 +260,7 @@ Partial Public Class FrmVGL
         ' size of 36. Larger models fill the height, and TamañoMasa shrinks the masses.
         Dim maxcant As Integer = decimal.Truncate((Panel2.Height - 50) / (15 + 2 * 40))
 
-        If nGL < maxcant Then
+        If nGL <= maxcant Then
 
             Dim alt As Integer = 50 + 90 * nGL
             ' Centres the model vertically. alt grows 90 px per mass.
@@ -484,11 +484,11 @@ Partial Public Class FrmVGL
         Else
             amp(1) = RespMaxVGL(TiposGraficas(1).SelectedIndex + 1)(NumeroGrafica(1).Value)
             pos(1) = Array.IndexOf(R(1), amp(1))
-            CoordenadaTextoAmplitud(1, titulo(1))
+            CoordenadaTextoAmplitud(1, TituloModos(1))
             ColocarMaximo(ColeccionEjesGraf(2), pos(1), amp(1), puntoXY, puntoXYdown)
             For i = 2 To NUDGraficasAct.Value
                 pos(i) = Array.IndexOf(R(i), RespMaxModos(i))
-                CoordenadaTextoAmplitud(i, titulo(i))
+                CoordenadaTextoAmplitud(i, TituloModos(i))
                 ColocarMaximo(ColeccionEjesGraf(i + 1), pos(i), RespMaxModos(i), puntoXY, puntoXYdown)
             Next
 
@@ -572,7 +572,7 @@ Partial Public Class FrmVGL
                                 'No graficar pues está anclada la liea
                                 Exit Sub
                             Else
-                                CoordenadaTextoAmplitud(q, titulo(q))
+                                CoordenadaTextoAmplitud(q, If(ChBRespuestaModos.Checked, TituloModos(q), titulo(q)))
                                 ColocarEjesPorGrafica(e.X, e.Y, q, ColeccionEjesGraf(q + 1))
                                 Exit Sub
                             End If
@@ -621,7 +621,7 @@ Partial Public Class FrmVGL
     Private Sub ColocarEjes(ByVal X As Integer, ByVal Y As Integer, ByVal Graficas As Integer)
         ColocarEjesCarga(X, Y)
         For i As Integer = 1 To Graficas
-            CoordenadaTextoAmplitud(i, titulo(i))
+            CoordenadaTextoAmplitud(i, If(ChBRespuestaModos.Checked, TituloModos(i), titulo(i)))
             ColocarEjesPorGrafica(X, Y, i, ColeccionEjesGraf(i + 1))
         Next
     End Sub

@@ -963,7 +963,7 @@ Partial Class FrmVGL
         '
         'HelpProvider1
         '
-        Me.HelpProvider1.HelpNamespace = "E:\Maestria\Tesis\23 DinamicaV3.0  14 jul 08\DinamicaV3.0\Ayuda.chm"
+        Me.HelpProvider1.HelpNamespace = "Ayuda.chm"
         '
         'FrmVGL
         '

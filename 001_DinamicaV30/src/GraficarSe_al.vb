@@ -25,6 +25,7 @@ Public Class GraficarSeñal
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapg
         ' Drawing goes into the bitmap shown as pic.Image, so it survives repaints of the box.
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapg)
         ' The axis is centred in the area below the 20-pixel top strip; e.g. a height of 220 gives
         ' Posicionmedia 120 and MitadAltura 100.
@@ -38,12 +39,14 @@ Public Class GraficarSeñal
         Mapa.DrawLine(lapiz2, CoordX, Posicionmedia, pic.Width, Posicionmedia)
         Dim Pestaña1 As New Pestaña(Mapa, pic, CoordX)
         Dim Marcador2 As New TextoHorizontal(NumLineas, CInt((pic.Height / 2) + 10), Sy, Mapa, texto, CoordX)
+        Mapa.Dispose()
     End Sub 'Crea el fondo de la ventana con titulo
 
     Sub New(ByVal pic As PictureBox, ByVal texto As String, ByVal Sx As Single, ByVal Sy As Single, ByVal DatosSeñal() As PointF, ByVal FEV As Double, ByVal Tiempo As String)
         Dim mapg As New Bitmap(pic.Width, pic.Height)
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapg
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapg)
         Posicionmedia = CInt((pic.Height / 2) + 10)
         MitadAltura = CInt((pic.Height - 20) / 2)
@@ -55,12 +58,14 @@ Public Class GraficarSeñal
         Dim Pestaña1 As New Pestaña(Mapa, pic, CoordX)
         Dim Marcador1 As New TextoHorizontal(NumLineas, Posicionmedia, Sy, FEV, Mapa, "t = " + Tiempo, pic.Width - 70)
         Mapa.DrawString(texto, fuenteN, Brushes.Black, CoordX + 5, 5)
+        Mapa.Dispose()
     End Sub
 
     Sub New(ByVal pic As PictureBox, ByVal texto As String, ByVal Sx As Single, ByVal Sy As Single, ByVal FE As Double, ByVal puntos() As PointF, ByVal ColorLapiz As Color, ByVal Grueso As Integer, ByRef Btmp As Bitmap)
         Dim mapg As New Bitmap(pic.Width, pic.Height)
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapg
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapg)
         ' Without a top strip the axis sits at half height and the grid starts at the top edge,
         ' with CoordY 0.
@@ -75,6 +80,8 @@ Public Class GraficarSeñal
         Mapa.DrawLines(lapiz, puntos)
         Mapa.DrawLine(lapiz2, CoordX, Posicionmedia, pic.Width, Posicionmedia)
         Dim Marcador5 As New TextoHorizontal(NumLineas, CInt(pic.Height / 2), Sy, FE, Mapa, texto, CoordX)
+        lapiz.Dispose()
+        Mapa.Dispose()
     End Sub
 
     ''' <summary>
@@ -85,14 +92,18 @@ Public Class GraficarSeñal
         Dim mapag As New Bitmap(pic.Width, pic.Height)
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapag
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapag)
         Mapa.DrawLines(lapiz, puntos)
+        lapiz.Dispose()
+        Mapa.Dispose()
     End Sub
 
     Sub New(ByVal pic As PictureBox, ByVal texto As String, ByVal Sx As Single, ByVal Sy As Single, ByVal FE As Double, ByRef Btmp As Bitmap)
         Dim mapg As New Bitmap(pic.Width, pic.Height)
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapg
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapg)
         Posicionmedia = CInt(pic.Height / 2)
         MitadAltura = CInt(pic.Height / 2)
@@ -101,12 +112,14 @@ Public Class GraficarSeñal
         Mapa.DrawLine(lapiz2, CoordX, Posicionmedia, pic.Width, Posicionmedia)
         Dim Marcador5 As New TextoHorizontal(NumLineas, CInt(pic.Height / 2), Sy, FE, Mapa, texto, CoordX)
         Btmp = mapg
+        Mapa.Dispose()
     End Sub
     Sub New(ByVal pic As PictureBox, ByVal Sx As Single, ByVal Sy As Single)
         Dim texto As String = ""
         Dim mapg As New Bitmap(pic.Width, pic.Height)
         Dim Mapa As Graphics = pic.CreateGraphics
         pic.Image = mapg
+        Mapa.Dispose()
         Mapa = Graphics.FromImage(mapg)
         Posicionmedia = CInt(pic.Height / 2)
         MitadAltura = CInt(pic.Height / 2)
@@ -114,6 +127,7 @@ Public Class GraficarSeñal
         Me.dibujafondo(pic, Mapa, Sx, Sy, 0)
         Mapa.DrawLine(lapiz2, CoordX, Posicionmedia, pic.Width, Posicionmedia)
         Dim Marcador5 As New TextoHorizontal(NumLineas, CInt(pic.Height / 2), Sy, Mapa, texto, CoordX)
+        Mapa.Dispose()
     End Sub
 
     ''' <summary>
@@ -122,9 +136,12 @@ Public Class GraficarSeñal
     ''' </summary>
     Sub New(ByVal pic As PictureBox, ByVal Btmp As Bitmap, ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, ByVal ColorLapiz As Color, ByVal Grueso As Integer)
         Dim Mapa As Graphics = Graphics.FromImage(Btmp)
-        Mapa.DrawLine(New Pen(ColorLapiz, Grueso), X1, Y1, X2, Y2)
+        Dim lapiz As New Pen(ColorLapiz, Grueso)
+        Mapa.DrawLine(lapiz, X1, Y1, X2, Y2)
         pic.Image = Btmp
         pic.Refresh()
+        lapiz.Dispose()
+        Mapa.Dispose()
     End Sub
 
 #End Region

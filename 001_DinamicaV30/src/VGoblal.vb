@@ -77,7 +77,7 @@ Module Matrices
         Dim fila2 As Integer = UBound(M2, 1)
 
         Dim newsuma As Double
-        Dim mult(fila2, columna2) As Double
+        Dim mult(columna1, columna2) As Double
 
         For x = 1 To columna1
             For z = 1 To columna2
