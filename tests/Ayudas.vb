@@ -87,6 +87,15 @@ Module Ayudas
     End Function
 
     ''' <summary>
+    ''' Answers Acerca de of either window: its title and the program's version, then closes it.
+    ''' </summary>
+    Public Sub CerrarAcercaDe(ByVal Dialogo As Form)
+        Assert.Equal("Acerca de Dinámica", Dialogo.Text)
+        Assert.Equal("Version 3.1.0.0", CType(Dialogo, AboutBox1).LabelVersion.Text)
+        Dialogo.Close()
+    End Sub
+
+    ''' <summary>
     ''' A click on a control that has no PerformClick, such as the program's image buttons.
     ''' </summary>
     Public Sub Pulsar(ByVal Control As Control)

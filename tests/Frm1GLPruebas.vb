@@ -209,12 +209,7 @@ Public Class Frm1GLPruebas
         Principal.CascadaToolStripMenuItem.PerformClick()
         Principal.HorizontalToolStripMenuItem.PerformClick()
 
-        Usar(Sub() Ventana.MnAcercade.PerformClick(),
-             Sub(f)
-                 Assert.Equal("Acerca de Dinámica", f.Text)
-                 Assert.Equal("Version 3.1.0.0", CType(f, AboutBox1).LabelVersion.Text)
-                 f.Close()
-             End Sub)
+        Usar(Sub() Ventana.MnAcercade.PerformClick(), AddressOf CerrarAcercaDe)
 
         Ventana.MnCerrar.PerformClick()
         Assert.True(Ventana.IsDisposed)

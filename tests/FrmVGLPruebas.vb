@@ -274,11 +274,7 @@ Public Class FrmVGLPruebas
 
     <Fact>
     Public Sub AcercaDeYCerrarDejaVolverAAbrirLaVentana()
-        Usar(Sub() Ventana.MnAcercade.PerformClick(), Sub(Dialogo)
-                                                          Assert.Equal("Acerca de Dinámica", Dialogo.Text)
-                                                          Assert.Equal("Version 3.1.0.0", CType(Dialogo, AboutBox1).LabelVersion.Text)
-                                                          Dialogo.Close()
-                                                      End Sub)
+        Usar(Sub() Ventana.MnAcercade.PerformClick(), AddressOf CerrarAcercaDe)
         Ventana.Mncerrar.PerformClick()
         Assert.True(Ventana.IsDisposed)
         Raton(Principal.MainMenu1, "OnClick", EventArgs.Empty)

@@ -547,7 +547,7 @@ Partial Public Class FrmVGL
         ' and drawing resumes at the current n.
         If Pausa = False Then
             For i = 1 To NUDGraficasAct.Value
-                Dim Cuadricula As New GraficarSeñal(AreaGrafica(i), If(ChBRespuestaModos.Checked, TituloModos(i), titulo(i)), SeparacionX, SeparacionY, Factor(i), BtmpGraf(i))
+                Dim Cuadricula As New GraficarSeñal(AreaGrafica(i), titulo(i), SeparacionX, SeparacionY, Factor(i), BtmpGraf(i))
             Next
         End If
         FactorEscalaHorizontalOscilador()
@@ -679,13 +679,13 @@ Partial Public Class FrmVGL
             Dim LineaRespPunto(4)() As PointF
             For i = 1 To NUDGraficasAct.Value
                 LineaRespPunto(i) = ArmarPuntos(AreaGrafica(i), 0, R(i), Factor(i), FacEscalaHoriz, n)
-                Dim Cuadricula As New GraficarSeñal(AreaGrafica(i), If(ChBRespuestaModos.Checked, TituloModos(i), titulo(i)), SeparacionX, SeparacionY, Factor(i), LineaRespPunto(i), LapizGrafica(i), Grueso(i), BtmpGraf(i))
+                Dim Cuadricula As New GraficarSeñal(AreaGrafica(i), titulo(i), SeparacionX, SeparacionY, Factor(i), LineaRespPunto(i), LapizGrafica(i), Grueso(i), BtmpGraf(i))
             Next
         End If
         If TipoMenu = 2 Then
             Dim Puntos(Paso) As PointF
             Puntos = ArmarPuntos(AreaGrafica(Tipograf), 0, R(Tipograf), Factor(Tipograf), FacEscalaHoriz, n)
-            Dim Grafica1 As New GraficarSeñal(AreaGrafica(Tipograf), If(ChBRespuestaModos.Checked, TituloModos(Tipograf), titulo(Tipograf)), SeparacionX, SeparacionY, Factor(Tipograf), Puntos, LapizGrafica(Tipograf), Grueso(Tipograf), BtmpGraf(Tipograf))
+            Dim Grafica1 As New GraficarSeñal(AreaGrafica(Tipograf), titulo(Tipograf), SeparacionX, SeparacionY, Factor(Tipograf), Puntos, LapizGrafica(Tipograf), Grueso(Tipograf), BtmpGraf(Tipograf))
         End If
 
 

@@ -83,6 +83,8 @@ Partial Public Class FrmVGL
                 End If
 
                 Rr(i) = ArmarPuntos(AreaGrafica(i), 0, R(i), Factor(i), FacEscalaHoriz, maxpuntos)
+                ' titulo holds the titles shown, which the animation and the reference lines read.
+                titulo(i) = TituloModos(i)
 
                 GrafSeñal = New GraficarSeñal(AreaGrafica(i), TituloModos(i),
                                     SeparacionX, SeparacionY, Factor(i),
@@ -484,11 +486,11 @@ Partial Public Class FrmVGL
         Else
             amp(1) = RespMaxVGL(TiposGraficas(1).SelectedIndex + 1)(NumeroGrafica(1).Value)
             pos(1) = Array.IndexOf(R(1), amp(1))
-            CoordenadaTextoAmplitud(1, TituloModos(1))
+            CoordenadaTextoAmplitud(1, titulo(1))
             ColocarMaximo(ColeccionEjesGraf(2), pos(1), amp(1), puntoXY, puntoXYdown)
             For i = 2 To NUDGraficasAct.Value
                 pos(i) = Array.IndexOf(R(i), RespMaxModos(i))
-                CoordenadaTextoAmplitud(i, TituloModos(i))
+                CoordenadaTextoAmplitud(i, titulo(i))
                 ColocarMaximo(ColeccionEjesGraf(i + 1), pos(i), RespMaxModos(i), puntoXY, puntoXYdown)
             Next
 
@@ -572,7 +574,7 @@ Partial Public Class FrmVGL
                                 'No graficar pues está anclada la liea
                                 Exit Sub
                             Else
-                                CoordenadaTextoAmplitud(q, If(ChBRespuestaModos.Checked, TituloModos(q), titulo(q)))
+                                CoordenadaTextoAmplitud(q, titulo(q))
                                 ColocarEjesPorGrafica(e.X, e.Y, q, ColeccionEjesGraf(q + 1))
                                 Exit Sub
                             End If
@@ -621,7 +623,7 @@ Partial Public Class FrmVGL
     Private Sub ColocarEjes(ByVal X As Integer, ByVal Y As Integer, ByVal Graficas As Integer)
         ColocarEjesCarga(X, Y)
         For i As Integer = 1 To Graficas
-            CoordenadaTextoAmplitud(i, If(ChBRespuestaModos.Checked, TituloModos(i), titulo(i)))
+            CoordenadaTextoAmplitud(i, titulo(i))
             ColocarEjesPorGrafica(X, Y, i, ColeccionEjesGraf(i + 1))
         Next
     End Sub
