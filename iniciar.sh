@@ -4,6 +4,6 @@
 cd "$(dirname "$0")"
 EXTRAS=xchm
 . .ci/instalar.sh || exit 1
-dotnet build 001_DinamicaV30/src/DinamicaV30.vbproj -nologo -v q || exit 1
-cd 001_DinamicaV30/src/bin/Debug/net48
+dotnet build DinamicaV30/DinamicaV30.vbproj -nologo -v q || exit 1
+cd DinamicaV30/bin/Debug/net48
 MONO_IOMAP=all MONO_HELP_VIEWER=xchm xvfb-run -a -s "-screen 0 1280x1024x24" mono DinamicaV30.exe
