@@ -34,7 +34,7 @@ Namespace Global.Botones
         ''' <summary>
         ''' Called while the mouse moves over the container: drops the highlight of the button.
         ''' </summary>
-        Public Sub enalce()
+        Public Sub QuitarResaltado()
             If Resaltado Then
                 Resaltado = False
                 Invalidate()
@@ -48,7 +48,7 @@ Namespace Global.Botones
         End Sub
 
         Protected Overrides Sub OnMouseLeave(ByVal e As EventArgs)
-            enalce()
+            QuitarResaltado()
             MyBase.OnMouseLeave(e)
         End Sub
 

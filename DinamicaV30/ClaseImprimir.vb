@@ -5,7 +5,7 @@ Public Class ClaseImprimir
     Private ValorInicio As Single = 0
     Private Incremento As Double = 0
     Private Dato As String
-    Public Sub New(ByVal NombreArchivo As System.IO.StreamWriter, ByVal Columnas As Integer, ByVal Datos()() As Double, _
+    Public Sub New(ByVal ArchivoSalida As System.IO.StreamWriter, ByVal Columnas As Integer, ByVal Datos()() As Double, _
                    ByVal formato As String, ByVal NumeroPuntos As Integer, ByVal ColumnaID As Boolean, _
                    ByVal inicio As Single, ByVal Incremento As Single)
 
@@ -16,8 +16,8 @@ Public Class ClaseImprimir
         For NPuntos = 1 To NumeroPuntos
             If ColumnaID = True Then
                 ' With inicio 0 and Incremento 0.5, row 3 gets 1.000.
-                NombreArchivo.Write((ValorInicio + (NPuntos - 1) * Incremento).ToString("0.000"))
-                NombreArchivo.Write(vbTab)
+                ArchivoSalida.Write((ValorInicio + (NPuntos - 1) * Incremento).ToString("0.000"))
+                ArchivoSalida.Write(vbTab)
             End If
 
             For Valor = 1 To Columnas
@@ -26,12 +26,12 @@ Public Class ClaseImprimir
                 Else
                     Dato = Datos(Valor)(NPuntos).ToString(formato)
                 End If
-                NombreArchivo.Write(Dato)
-                NombreArchivo.Write(vbTab)
+                ArchivoSalida.Write(Dato)
+                ArchivoSalida.Write(vbTab)
             Next
 
             ' Every row ends with a tab before the line break.
-            NombreArchivo.Write(vbCrLf)
+            ArchivoSalida.Write(vbCrLf)
         Next
     End Sub
 End Class

@@ -153,11 +153,11 @@ Partial Public Class Frm1GL
                                                  DatosGraficaSeñal, maxpuntos, deltaT)
             Select Case n
                 Case 1
-                    SOL1GL.Resulatdos(RX1, RV1, RAr1, RAa1)
+                    SOL1GL.Resultados(RX1, RV1, RAr1, RAa1)
                 Case 2
-                    SOL1GL.Resulatdos(RX2, RV2, RAr2, RAa2)
+                    SOL1GL.Resultados(RX2, RV2, RAr2, RAa2)
                 Case 3
-                    SOL1GL.Resulatdos(RX3, RV3, RAr3, RAa3)
+                    SOL1GL.Resultados(RX3, RV3, RAr3, RAa3)
             End Select
 
             ' Columns 1 to 4 of Constantes1GL hold a1..a4 and columns 5 to 8 hold b1..b4, one row
@@ -177,7 +177,7 @@ Partial Public Class Frm1GL
                 RespMax(n, i) = MaxRes(i)
             Next
 
-            ' Must follow Resulatdos, because base shear is built from the RX array that call
+            ' Must follow Resultados, because base shear is built from the RX array that call
             ' fills.
             CalcularVbasal(n)
             ' Column 5 is the peak base shear, taken as peak displacement times stiffness.
@@ -209,10 +209,10 @@ Partial Public Class Frm1GL
         NumeroGrafica.Add(NUDGrafica2)
         NumeroGrafica.Add(NUDGrafica3)
 
-        ColleccionEjesEsp.Clear()
-        ColleccionEjesEsp.Add(CapaEjeEspectro1)
-        ColleccionEjesEsp.Add(CapaEjeEspectro2)
-        ColleccionEjesEsp.Add(CapaEjeEspectro3)
+        ColeccionEjesEsp.Clear()
+        ColeccionEjesEsp.Add(CapaEjeEspectro1)
+        ColeccionEjesEsp.Add(CapaEjeEspectro2)
+        ColeccionEjesEsp.Add(CapaEjeEspectro3)
 
         ColeccionEjesGraf.Clear()
         ColeccionEjesGraf.Add(Capa2Carga)

@@ -10,17 +10,17 @@ Partial Public Class Frm1GL
         ' Slot k holds the height each response plot gets when k plots are active. With AlturaGraf
         ' = 100: one plot gets 310, two get 152 each and three get 100 each. NUDGraficasAct must
         ' stay between 0 and 3.
-        Dim osc() As Integer = {0, 0, 0, 0}
+        Dim Alturas() As Integer = {0, 0, 0, 0}
         Dim alturaMax As Integer
         Dim Incremento As Integer = AlturaGraf + 40
         Dim EspMaxSimul As Integer = AlturaGraf * 4 + 50
-        osc(0) = 0
-        osc(1) = EspMaxSimul - Incremento
+        Alturas(0) = 0
+        Alturas(1) = EspMaxSimul - Incremento
         ' Two plots split the one-plot height less one 5 px gap. Integer assignment rounds 152.5
         ' to 152.
-        osc(2) = (EspMaxSimul - Incremento - 5) / 2
-        osc(3) = AlturaGraf
-        alturaMax = osc(CInt(NUDGraficasAct.Value))
+        Alturas(2) = (EspMaxSimul - Incremento - 5) / 2
+        Alturas(3) = AlturaGraf
+        alturaMax = Alturas(CInt(NUDGraficasAct.Value))
         ' The load area is AlturaGraf + 25 high and starts at y = 10, so starting at AlturaGraf +
         ' 40 leaves a 5 px gap below it.
         Dim Desplazamiento As Integer = AlturaGraf + 40
@@ -440,7 +440,7 @@ Partial Public Class Frm1GL
 
     End Sub
 
-    Private Sub PictureBoxes_Move(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Capa2PictureBox1.MouseMove, Capa2PictureBox2.MouseMove, Capa2PictureBox3.MouseMove, Capa2Carga.MouseMove
+    Private Sub PictureBoxes_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Capa2PictureBox1.MouseMove, Capa2PictureBox2.MouseMove, Capa2PictureBox3.MouseMove, Capa2Carga.MouseMove
         Dim sw As Boolean = True
         ' Case sw is Case True. Independent axes are handled there, and linked axes under Case
         ' False.
@@ -502,7 +502,7 @@ Partial Public Class Frm1GL
         ' and X = 101, the index is 40 and the time shown is 40 * deltaT.
         PosX = X / FacEscalaHoriz
         AlturaY = DatosGraficaSeñal(CInt(PosX))
-        Dim daf As New ClaseEjesReferencia(Capa2Carga, X, "= " & Format(AlturaY, "0.00 E00"), puntoCarga, "t = " & Format((PosX * deltaT), "0.00"), New Point(5, AreaGrafica(0).Height - 15))
+        Dim LineaReferencia As New ClaseEjesReferencia(Capa2Carga, X, "= " & Format(AlturaY, "0.00 E00"), puntoCarga, "t = " & Format((PosX * deltaT), "0.00"), New Point(5, AreaGrafica(0).Height - 15))
         ' The last axis position is kept per plot, with index 0 for the load.
         EjeX(0) = X
         EjeY(0) = Y
@@ -513,7 +513,7 @@ Partial Public Class Frm1GL
         Dim PosX As Single
         PosX = X / FacEscalaHoriz
         AlturaY = R(Tipo)(CInt(PosX))
-        Dim daf As New ClaseEjesReferencia(Pic, X, "= " & Format(AlturaY, "0.00 E00"), puntoXY, "t = " & Format((PosX * deltaT), "0.00"), puntoXYdown)
+        Dim LineaReferencia As New ClaseEjesReferencia(Pic, X, "= " & Format(AlturaY, "0.00 E00"), puntoXY, "t = " & Format((PosX * deltaT), "0.00"), puntoXYdown)
         EjeX(Tipo) = X
         EjeY(Tipo) = Y
     End Sub

@@ -68,7 +68,7 @@ Partial Public Class Frm1GL
     ''' </summary>
     Private Sub PosicionCapasEjesEspectros(ByVal visibles As Boolean, ByVal Graficas As Integer)
         For i = 1 To Graficas
-            With ColleccionEjesEsp.Item(i)
+            With ColeccionEjesEsp.Item(i)
                 .Visible = visibles
                 .Width = AreaOscilador(i).Width
                 .Height = AreaOscilador(i).Height
@@ -82,7 +82,7 @@ Partial Public Class Frm1GL
         For i = 1 To GrafActv
             ' Redraws at the last X stored by DibujoEjesEspectros, so the cursors keep their place
             ' after a resize or a data refresh.
-            DibujoEjesEspectros(XejesEspectros(i), ColleccionEjesEsp.Item(i), CInt(TiposGraficas.Item(i).SelectedIndex), CInt(NumeroGrafica.Item(i).Value), i)
+            DibujoEjesEspectros(XejesEspectros(i), ColeccionEjesEsp.Item(i), CInt(TiposGraficas.Item(i).SelectedIndex), CInt(NumeroGrafica.Item(i).Value), i)
         Next i
     End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class Frm1GL
         PuntoEje = New PointF(CSng(X), CSng(Yexacta))
         Dim CoordenadasY As New Point(Me.CapaEjeEspectro1.Width - 55, 5)
         Dim CoordenadasX As New Point(5, 20)
-        Dim DesgrEsp = New ClaseEjesReferencia(pic, PuntoEje, Format(P1, "0.00 E00"), CoordenadasY, "T = " & Format(NumPuntoClick, "0.00"), CoordenadasX)
+        Dim LineaReferencia = New ClaseEjesReferencia(pic, PuntoEje, Format(P1, "0.00 E00"), CoordenadasY, "T = " & Format(NumPuntoClick, "0.00"), CoordenadasX)
         ' Stored so that CapasEjesEspectros can redraw the cursor at the same place.
         XejesEspectros(q) = CInt(X)
         ' Any cursor redraw clears the check mark of the maximum-values menu.
@@ -147,7 +147,7 @@ Partial Public Class Frm1GL
     ''' <summary>
     ''' Each click toggles pinning of that spectrum's cursor.
     ''' </summary>
-    Private Sub Espectros_Clik(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CapaEjeEspectro3.Click, CapaEjeEspectro2.Click, CapaEjeEspectro1.Click
+    Private Sub Espectros_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CapaEjeEspectro3.Click, CapaEjeEspectro2.Click, CapaEjeEspectro1.Click
         If sender Is CapaEjeEspectro1 Then
             AnclarEjesEspectros(1) = Not AnclarEjesEspectros(1)
         ElseIf sender Is CapaEjeEspectro2 Then
@@ -204,7 +204,7 @@ Partial Public Class Frm1GL
             ' Converts from pixels back to a sample index into the response series. CInt rounds to
             ' the nearest index.
             x = CInt(Me.EjeX(g) / Me.FacEscalaHoriz)
-            Dim M() As Single = CaclularMasa(ModuloGeneral.K1GL, NumOscil)
+            Dim M() As Single = CalcularMasa(ModuloGeneral.K1GL, NumOscil)
             Me.CapaVbasal(g).Visible = True
             Dim objetaux As New ClaseDibujoVbasal1(Me.CapaVbasal(g), ModuloGeneral.M1GL(Noscil), ModuloGeneral.K1GL(Noscil), ModuloGeneral.Respuestas(Noscil * 5)(x))
         End If

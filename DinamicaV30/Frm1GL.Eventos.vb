@@ -20,7 +20,7 @@ Partial Public Class Frm1GL
 
     End Sub
 
-    Private Sub Form1GL_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Frm1GL_Load(ByVal sender As Object, ByVal e As EventArgs)
 
         ' The validation object is created once and reused if the form loads again.
         If ObjetoData Is Nothing Then ObjetoData = New ClaseValidacion(DataGrid2, False, False)
@@ -80,7 +80,7 @@ Partial Public Class Frm1GL
                 If ValidarTyXhi(e.ColumnIndex, e.RowIndex, CSng(sender.CurrentCell.FormattedValue)) Then
                     cargardatos()
                     DatosPreliminaresRespuesta(NUDGraficasAct.Value, False)
-                    CaclularMasa(K1GL, NUD.Value)
+                    CalcularMasa(K1GL, NUD.Value)
                 End If
             End If
         End If
@@ -96,16 +96,16 @@ Partial Public Class Frm1GL
 
     End Sub
 
-    Private Sub GroupBox3_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GpBAnimacionOsc.MouseMove
-        BotonPlay1.enalce()
-        BotonPausa1.enalce()
-        BotonStop1.enalce()
+    Private Sub GpBAnimacionOsc_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GpBAnimacionOsc.MouseMove
+        BotonPlay1.QuitarResaltado()
+        BotonPausa1.QuitarResaltado()
+        BotonStop1.QuitarResaltado()
     End Sub
 
     Private Sub GBEspectros_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GBEspectros.MouseMove
-        BotonPlay2.enalce()
-        BotonPausa2.enalce()
-        BotonStop2.enalce()
+        BotonPlay2.QuitarResaltado()
+        BotonPausa2.QuitarResaltado()
+        BotonStop2.QuitarResaltado()
     End Sub
 
     Private Sub NUDEspectros_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUDespectros.ValueChanged

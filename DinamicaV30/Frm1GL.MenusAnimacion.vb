@@ -6,7 +6,7 @@ Partial Public Class Frm1GL
         EstableceNumOscil()
 
         'Calculo de la masa para el factor de respuesta
-        CaclularMasa(K1GL, NUD.Value)
+        CalcularMasa(K1GL, NUD.Value)
 
         'Desabilito el entorno de calculo
         MnPantalla.Enabled = False
@@ -135,7 +135,7 @@ Partial Public Class Frm1GL
                     AceptarEspectros = True
 
                     'Valores para el periodo final e inicial para el calculo de espectros     
-                    Tinicial = FormEspectros.PeriodoInical
+                    Tinicial = FormEspectros.PeriodoInicial
                     TFinal = FormEspectros.PeriodoFinal
                     'Intervalo
                     IntervaloT = FormEspectros.IntervaloDT
@@ -222,7 +222,7 @@ Partial Public Class Frm1GL
 
         Dim frmPropiedades As FrmOpciones
         Dim Graf As Integer
-        Dim numgraficas As Integer
+        Dim SepMalla As Integer
 
         ' If the menu was opened from any other control, Graf stays 0 and element 0 of the pen and
         ' thickness arrays is edited.
@@ -235,8 +235,8 @@ Partial Public Class Frm1GL
         End If
 
         'Armo las propiedades para el modulo frmopciones.vb
-        numgraficas = CInt(SeparacionX / FacEscalaHoriz * deltaT)
-        frmPropiedades = New FrmOpciones(LapizGrafica(Graf), Grueso(Graf), Duracion, numgraficas)
+        SepMalla = CInt(SeparacionX / FacEscalaHoriz * deltaT)
+        frmPropiedades = New FrmOpciones(LapizGrafica(Graf), Grueso(Graf), Duracion, SepMalla)
         frmPropiedades.ShowDialog()
         If frmPropiedades.AceptarCambios = True Then
             ' Keeps ParametrosCuadricula from replacing the spacing the user just chose.
@@ -375,7 +375,7 @@ Partial Public Class Frm1GL
             Tesp = (ListaPuntosEsp(VDT) - ListaPuntosEsp(1)) * FactEscalaHorizEsp
             'Si se quiere marcar el valor en las gráficas
             'Primera opción para 1 ala vez
-            DibujoEjesEspectros(Tesp, ColleccionEjesEsp(i), TiposGraficas(i).SelectedIndex, NumeroGrafica(i).Value, i)
+            DibujoEjesEspectros(Tesp, ColeccionEjesEsp(i), TiposGraficas(i).SelectedIndex, NumeroGrafica(i).Value, i)
             AnclarEjesEspectros(i) = True
         Next
 
@@ -557,7 +557,7 @@ Partial Public Class Frm1GL
 
         'Identificamos el numero de espectros que existen
         ReDim PuntosMax(NumEspectros)
-        Dim z As FrmCalculando
+        Dim Calculando As FrmCalculando
         For i = 1 To NumEspectros
             ReDim PuntosMax(i)(4)
         Next
@@ -599,10 +599,10 @@ Partial Public Class Frm1GL
 
 
         'Creo el formulario de calculos
-        z = New FrmCalculando(PuntosEsp)
+        Calculando = New FrmCalculando(PuntosEsp)
         ' While this modal dialog is open, its message loop keeps the TmEspectros and Timer2 ticks
         ' running, so the calculation proceeds behind it.
-        z.ShowDialog()
+        Calculando.ShowDialog()
 
 
     End Sub

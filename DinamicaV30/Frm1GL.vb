@@ -89,7 +89,7 @@ Partial Public Class Frm1GL
     'Variables Colecciones
     Private TiposGraficas As Collection
     Private NumeroGrafica As Collection
-    Private ColleccionEjesEsp As Collection
+    Private ColeccionEjesEsp As Collection
     Private ColeccionEjesGraf As Collection
     Private ColeccionTipoCarga As Collection
 
@@ -217,7 +217,7 @@ Partial Public Class Frm1GL
 
         TiposGraficas = New Collection
         NumeroGrafica = New Collection
-        ColleccionEjesEsp = New Collection
+        ColeccionEjesEsp = New Collection
         ColeccionEjesGraf = New Collection
         ColeccionTipoCarga = New Collection
 
@@ -237,7 +237,7 @@ Partial Public Class Frm1GL
         m = 1
         p = 1
 
-        AddHandler Load, AddressOf Form1GL_Load
+        AddHandler Load, AddressOf Frm1GL_Load
         AddHandler FormClosing, AddressOf Frm1GL_FormClosing
     End Sub
 

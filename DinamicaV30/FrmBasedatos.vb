@@ -53,7 +53,7 @@ Public Class FrmBasedatos
         BloquearMenu2()
         ' Sets PathCompleto and creates the folder, so it must run before CargarBaseDatos lists
         ' files.
-        VerifcarCarpeta()
+        VerificarCarpeta()
         CargarBaseDatos()
 
 
@@ -195,10 +195,10 @@ Public Class FrmBasedatos
     Private Sub MnBorrarTodos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnBorrarTodos.Click
 
         If MsgBox("¿Está seguro de borrar todos los registros?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel + vbCritical, version) = vbOK Then
-            ' Deletes the folder and everything in it; VerifcarCarpeta then recreates it empty,
+            ' Deletes the folder and everything in it; VerificarCarpeta then recreates it empty,
             ' because GetFiles throws on a missing folder.
             System.IO.Directory.Delete(PathCompleto, True)
-            VerifcarCarpeta()
+            VerificarCarpeta()
             CargarBaseDatos()
             MostrarPropiedades("")
         End If
@@ -407,7 +407,7 @@ Public Class FrmBasedatos
     End Sub
 
     Public Function VerificaNombre(ByVal Nombre As String) As Boolean
-        If VerficaExistenciaArchivo(Nombre) = True Then
+        If VerificaExistenciaArchivo(Nombre) = True Then
             Return True
         End If
         If VerificaRepeticionNombre(Nombre) = True Then
@@ -419,7 +419,7 @@ Public Class FrmBasedatos
         Return False
     End Function
 
-    Public Function VerficaExistenciaArchivo(ByVal Nombre As String) As Boolean
+    Public Function VerificaExistenciaArchivo(ByVal Nombre As String) As Boolean
 
         If System.IO.File.Exists(PathCompleto + "\" + Nombre + ".txt") = True Then
             ' Yes returns False so the record goes ahead and overwrites the file.
@@ -468,7 +468,7 @@ Public Class FrmBasedatos
 
     End Function
 
-    Private Sub VerifcarCarpeta()
+    Private Sub VerificarCarpeta()
 
         PathCompleto = PathRegistros + "\Registros"
 

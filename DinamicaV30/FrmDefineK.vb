@@ -30,7 +30,7 @@ Public Class FrmDefineK
         ObjetoData.DetenerValidacionDataGrid()
     End Sub
 
-    Private Sub FrmDefineMasa_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDefineK_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Created only once; FormClosing stops its validation.
         If ObjetoData Is Nothing Then ObjetoData = New ClaseValidacion(Me.DataGridView1, False, 0, False)
         PropiedadesIniciales()  ' carga constantes DM, DK=k, DW ,DT iniciales

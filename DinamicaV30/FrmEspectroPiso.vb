@@ -34,7 +34,7 @@ Public Class FrmEspectroPiso
         CambiarForma()
     End Sub
 
-    Private Sub Dialog1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    Private Sub FrmEspectroPiso_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
         Me.Close()
     End Sub
 

@@ -14,7 +14,7 @@ Public Class FrmEspectros
     Public Function OpcionAceptar() As Boolean
         Return Aceptar
     End Function
-    Public Function PeriodoInical() As Single
+    Public Function PeriodoInicial() As Single
         Return Ti
     End Function
     Public Function PeriodoFinal() As Single

@@ -20,7 +20,7 @@ Public Class FrmLeerArchivo
     Dim Objeto As ClaseValidacion
 
     'FUNCIONES PERSONALES
-    Private Sub frpreliminar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmLeerArchivo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If Objeto Is Nothing Then Objeto = New ClaseValidacion(TbDeltaT, "0.123456789")
 
@@ -129,12 +129,12 @@ Public Class FrmLeerArchivo
         ' Columns are numbered from 1, so element 0 is never filled.
         ReDim LecturaValores(CInt(NUDColumnas.Value))
         ReDim Longitudes(CInt(NUDColumnas.Value))
-        For nm6 As Decimal = 1 To NUDColumnas.Value
+        For Columna As Decimal = 1 To NUDColumnas.Value
             ' Indices run 0 to 12000 and reading starts at 1, so each column holds at most 12000
             ' values; reading a 12001st raises error 9.
             Dim x(12000) As Double
 
-            LecturaValores(CInt(nm6)) = x
+            LecturaValores(CInt(Columna)) = x
         Next
         ImprimirArchivo()
         ' The text box lines are read back from this file, so edits made in the dialog are what
@@ -236,11 +236,11 @@ Public Class FrmLeerArchivo
 
     Private Sub FixMatrix()
 
-        For m6 As Decimal = 1 To NUDColumnas.Value
+        For Columna As Decimal = 1 To NUDColumnas.Value
             ' A full column already has indices 0 to 12000, so it is left as it is; others shrink
             ' to 0..n, e.g. 300 values give 301 slots.
-            If Longitudes(CInt(m6)) < 12000 Then
-                ReDim Preserve LecturaValores(CInt(m6))(Longitudes(CInt(m6)))
+            If Longitudes(CInt(Columna)) < 12000 Then
+                ReDim Preserve LecturaValores(CInt(Columna))(Longitudes(CInt(Columna)))
             End If
         Next
 
@@ -251,10 +251,10 @@ Public Class FrmLeerArchivo
     End Sub
 
     Private Sub VerificarDatosCapturados()
-        For m6 As Decimal = 1 To NUDColumnas.Value
+        For Columna As Decimal = 1 To NUDColumnas.Value
             ' Every column needs at least 50 values; the first short column leaves the result
             ' False.
-            If Longitudes(CInt(m6)) < 50 Then
+            If Longitudes(CInt(Columna)) < 50 Then
                 ArchivoCorrecto = False
                 Exit Sub
             Else

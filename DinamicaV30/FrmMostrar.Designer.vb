@@ -34,7 +34,7 @@ Partial Class FrmMostrar
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.CopiarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GpBContantes = New System.Windows.Forms.GroupBox()
+        Me.GpBConstantes = New System.Windows.Forms.GroupBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.LbD1 = New System.Windows.Forms.Label()
         Me.LbV1 = New System.Windows.Forms.Label()
@@ -57,7 +57,7 @@ Partial Class FrmMostrar
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ToolStrip1.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
-        Me.GpBContantes.SuspendLayout()
+        Me.GpBConstantes.SuspendLayout()
         Me.SuspendLayout()
         '
         'GpMostrar
@@ -162,30 +162,30 @@ Partial Class FrmMostrar
         Me.CopiarToolStripMenuItem.Size = New System.Drawing.Size(116, 22)
         Me.CopiarToolStripMenuItem.Text = "Copiar"
         '
-        'GpBContantes
+        'GpBConstantes
         '
-        Me.GpBContantes.Controls.Add(Me.LbV4)
-        Me.GpBContantes.Controls.Add(Me.Label14)
-        Me.GpBContantes.Controls.Add(Me.LbD4)
-        Me.GpBContantes.Controls.Add(Me.Label16)
-        Me.GpBContantes.Controls.Add(Me.LbV3)
-        Me.GpBContantes.Controls.Add(Me.Label10)
-        Me.GpBContantes.Controls.Add(Me.LbD3)
-        Me.GpBContantes.Controls.Add(Me.Label12)
-        Me.GpBContantes.Controls.Add(Me.LbV2)
-        Me.GpBContantes.Controls.Add(Me.Label6)
-        Me.GpBContantes.Controls.Add(Me.LbD2)
-        Me.GpBContantes.Controls.Add(Me.Label8)
-        Me.GpBContantes.Controls.Add(Me.LbV1)
-        Me.GpBContantes.Controls.Add(Me.Label4)
-        Me.GpBContantes.Controls.Add(Me.LbD1)
-        Me.GpBContantes.Controls.Add(Me.Label1)
-        Me.GpBContantes.Location = New System.Drawing.Point(311, 28)
-        Me.GpBContantes.Name = "GpBContantes"
-        Me.GpBContantes.Size = New System.Drawing.Size(182, 86)
-        Me.GpBContantes.TabIndex = 5
-        Me.GpBContantes.TabStop = False
-        Me.GpBContantes.Text = "Constantes:"
+        Me.GpBConstantes.Controls.Add(Me.LbV4)
+        Me.GpBConstantes.Controls.Add(Me.Label14)
+        Me.GpBConstantes.Controls.Add(Me.LbD4)
+        Me.GpBConstantes.Controls.Add(Me.Label16)
+        Me.GpBConstantes.Controls.Add(Me.LbV3)
+        Me.GpBConstantes.Controls.Add(Me.Label10)
+        Me.GpBConstantes.Controls.Add(Me.LbD3)
+        Me.GpBConstantes.Controls.Add(Me.Label12)
+        Me.GpBConstantes.Controls.Add(Me.LbV2)
+        Me.GpBConstantes.Controls.Add(Me.Label6)
+        Me.GpBConstantes.Controls.Add(Me.LbD2)
+        Me.GpBConstantes.Controls.Add(Me.Label8)
+        Me.GpBConstantes.Controls.Add(Me.LbV1)
+        Me.GpBConstantes.Controls.Add(Me.Label4)
+        Me.GpBConstantes.Controls.Add(Me.LbD1)
+        Me.GpBConstantes.Controls.Add(Me.Label1)
+        Me.GpBConstantes.Location = New System.Drawing.Point(311, 28)
+        Me.GpBConstantes.Name = "GpBConstantes"
+        Me.GpBConstantes.Size = New System.Drawing.Size(182, 86)
+        Me.GpBConstantes.TabIndex = 5
+        Me.GpBConstantes.TabStop = False
+        Me.GpBConstantes.Text = "Constantes:"
         '
         'Label1
         '
@@ -352,7 +352,7 @@ Partial Class FrmMostrar
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(499, 360)
-        Me.Controls.Add(Me.GpBContantes)
+        Me.Controls.Add(Me.GpBConstantes)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.GpMostrar)
         Me.Controls.Add(Me.DataGridView1)
@@ -368,8 +368,8 @@ Partial Class FrmMostrar
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.ContextMenuStrip1.ResumeLayout(False)
-        Me.GpBContantes.ResumeLayout(False)
-        Me.GpBContantes.PerformLayout()
+        Me.GpBConstantes.ResumeLayout(False)
+        Me.GpBConstantes.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -385,7 +385,7 @@ Partial Class FrmMostrar
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents CopiarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GpBContantes As System.Windows.Forms.GroupBox
+    Friend WithEvents GpBConstantes As System.Windows.Forms.GroupBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents LbV4 As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label

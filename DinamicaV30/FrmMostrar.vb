@@ -110,7 +110,7 @@ Public Class FrmMostrar
     Private Sub NUDGrafica_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NUDGrafica.ValueChanged, CbTipoGrafica.SelectedIndexChanged
         If Activar = True Then
             CrearTablas(RbBloque.Checked, NUDGrafica.Value)
-            GpBContantes.Text = "Constantes del Osc " & NUDGrafica.Value
+            GpBConstantes.Text = "Constantes del Osc " & NUDGrafica.Value
             CrearColeccionLabels()
             CargarConstantes(NUDGrafica.Value)
         End If

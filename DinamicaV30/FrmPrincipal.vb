@@ -57,7 +57,7 @@ Public Class FrmPrincipal
     ''' Runs on any click of the menu strip, not only "Menu"; each item is enabled only while its
     ''' flag is True, so a kind whose flag is False cannot be opened again.
     ''' </summary>
-    Private Sub MnMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu1.Click
+    Private Sub MainMenu1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MainMenu1.Click
         Me.Mn1GL.Enabled = Cerrar1gl
         Me.MnVGL.Enabled = CerrarVgl
     End Sub

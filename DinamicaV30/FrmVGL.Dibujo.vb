@@ -662,7 +662,7 @@ Partial Public Class FrmVGL
                 End If
 
                 CoordenadasEspectros()
-                ObjetoForm = New FrmEspectroPiso(Xpiso, Ypiso, "Esp de Piso " & MasaIndex, VectorPiso, FormEspectros.PeriodoInical, _
+                ObjetoForm = New FrmEspectroPiso(Xpiso, Ypiso, "Esp de Piso " & MasaIndex, VectorPiso, FormEspectros.PeriodoInicial, _
                                                  FormEspectros.IntervaloDT, FEV, FEH)
                 ObjetoForm.Show()
 

@@ -39,10 +39,10 @@ Partial Public Class FrmVGL
 
     Private Sub CoordenadasEspectros()
 
-        Dim picasa = New Windows.Forms.PictureBox
+        Dim picEspectro = New Windows.Forms.PictureBox
 
-        picasa.Width = 180
-        picasa.Height = 180
+        picEspectro.Width = 180
+        picEspectro.Height = 180
 
         Dim A As New MaxValorSeñal.ValorMaxSeñal(Of Double, MaxValorSeñal.Calculadora)(PuntosEspPiso(MasaIndex)(4))
 
@@ -58,7 +58,7 @@ Partial Public Class FrmVGL
         End If
 
 
-        VectorPiso = ArmarPuntosEspectros(picasa, PuntosEspPiso(MasaIndex)(4), ListaPuntosEsp, FEV, FEH, ListaPuntosEsp.Length - 1)
+        VectorPiso = ArmarPuntosEspectros(picEspectro, PuntosEspPiso(MasaIndex)(4), ListaPuntosEsp, FEV, FEH, ListaPuntosEsp.Length - 1)
 
     End Sub
 

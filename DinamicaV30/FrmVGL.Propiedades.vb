@@ -164,9 +164,9 @@ Partial Public Class FrmVGL
     End Sub
 
     Private Sub GpBanimacion_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GpBAnimacion.MouseMove
-        BotonPlay1.enalce()
-        BotonPausa1.enalce()
-        BotonStop1.enalce()
+        BotonPlay1.QuitarResaltado()
+        BotonPausa1.QuitarResaltado()
+        BotonStop1.QuitarResaltado()
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
@@ -198,7 +198,7 @@ Partial Public Class FrmVGL
         If CheckBox1.Checked Then DibujaModos(NUDformaM.Value, Flecha)
     End Sub
 
-    Private Sub CbRespuestaModos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChBRespuestaModos.CheckedChanged
+    Private Sub ChBRespuestaModos_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChBRespuestaModos.CheckedChanged
         ' In modal mode combo 1 chooses the quantity for every curve, so combos 2 to 4 are locked.
         Dim k As Integer
         For k = 2 To 4

@@ -47,7 +47,7 @@ Partial Class FrmVerRespuestas
         Me.Label5 = New System.Windows.Forms.Label()
         Me.DataGridDatosModo = New System.Windows.Forms.DataGridView()
         Me.TabPage4 = New System.Windows.Forms.TabPage()
-        Me.BtRespuestaTotal = New System.Windows.Forms.Button()
+        Me.BtRespCortante = New System.Windows.Forms.Button()
         Me.DataGridCortante = New System.Windows.Forms.DataGridView()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.Label6 = New System.Windows.Forms.Label()
@@ -330,7 +330,7 @@ Partial Class FrmVerRespuestas
         'TabPage4
         '
         Me.TabPage4.BackColor = System.Drawing.Color.Transparent
-        Me.TabPage4.Controls.Add(Me.BtRespuestaTotal)
+        Me.TabPage4.Controls.Add(Me.BtRespCortante)
         Me.TabPage4.Controls.Add(Me.DataGridCortante)
         Me.TabPage4.Controls.Add(Me.GroupBox2)
         Me.TabPage4.Location = New System.Drawing.Point(4, 22)
@@ -339,15 +339,15 @@ Partial Class FrmVerRespuestas
         Me.TabPage4.TabIndex = 3
         Me.TabPage4.Text = "Fuerza Cortante"
         '
-        'BtRespuestaTotal
+        'BtRespCortante
         '
-        Me.BtRespuestaTotal.Image = My.Resources.Resources.SAVE
-        Me.BtRespuestaTotal.Location = New System.Drawing.Point(568, 6)
-        Me.BtRespuestaTotal.Name = "BtRespuestaTotal"
-        Me.BtRespuestaTotal.Size = New System.Drawing.Size(29, 30)
-        Me.BtRespuestaTotal.TabIndex = 11
-        Me.ToolTip1.SetToolTip(Me.BtRespuestaTotal, "Guardar la Fuerza Cortante de cada Grado de Libertad")
-        Me.BtRespuestaTotal.UseVisualStyleBackColor = True
+        Me.BtRespCortante.Image = My.Resources.Resources.SAVE
+        Me.BtRespCortante.Location = New System.Drawing.Point(568, 6)
+        Me.BtRespCortante.Name = "BtRespCortante"
+        Me.BtRespCortante.Size = New System.Drawing.Size(29, 30)
+        Me.BtRespCortante.TabIndex = 11
+        Me.ToolTip1.SetToolTip(Me.BtRespCortante, "Guardar la Fuerza Cortante de cada Grado de Libertad")
+        Me.BtRespCortante.UseVisualStyleBackColor = True
         '
         'DataGridCortante
         '
@@ -486,7 +486,7 @@ Partial Class FrmVerRespuestas
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents BtRespTotal As System.Windows.Forms.Button
     Friend WithEvents BtRespTipo As System.Windows.Forms.Button
-    Friend WithEvents BtRespuestaTotal As System.Windows.Forms.Button
+    Friend WithEvents BtRespCortante As System.Windows.Forms.Button
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage

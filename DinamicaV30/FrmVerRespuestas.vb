@@ -342,9 +342,9 @@ Public Class FrmVerRespuestas
     End Sub
 
     Private Sub CalculaRespuestaModal()
-        Dim gl As Integer
+        Dim Modo As Integer
         Dim Tipo As Integer = CbModo.SelectedIndex + 1
-        Dim ModoNumero As Integer = CInt(NUDmodo.Value)
+        Dim Nivel As Integer = CInt(NUDmodo.Value)
         Dim I As Integer
         Dim J As Integer
         Dim K As Integer
@@ -359,16 +359,16 @@ Public Class FrmVerRespuestas
         ' acceleration.
         For J = 1 To Maxpuntos
             For K = 1 To columnas
-                gl = Valores(2, K)
+                Modo = Valores(2, K)
                 Select Case Tipo
                     Case 1
-                        RespuestaModal(K)(J) = auxD(gl)(J) * Fi(ModoNumero, gl) * FP(gl, 1)
+                        RespuestaModal(K)(J) = auxD(Modo)(J) * Fi(Nivel, Modo) * FP(Modo, 1)
                     Case 2
-                        RespuestaModal(K)(J) = auxV(gl)(J) * Fi(ModoNumero, gl) * FP(gl, 1)
+                        RespuestaModal(K)(J) = auxV(Modo)(J) * Fi(Nivel, Modo) * FP(Modo, 1)
                     Case 3
-                        RespuestaModal(K)(J) = auxAr(gl)(J) * Fi(ModoNumero, gl) * FP(gl, 1)
+                        RespuestaModal(K)(J) = auxAr(Modo)(J) * Fi(Nivel, Modo) * FP(Modo, 1)
                     Case 4
-                        RespuestaModal(K)(J) = auxAa(gl)(J) * Fi(ModoNumero, gl) * FP(gl, 1)
+                        RespuestaModal(K)(J) = auxAa(Modo)(J) * Fi(Nivel, Modo) * FP(Modo, 1)
                 End Select
             Next
         Next
@@ -407,7 +407,7 @@ Public Class FrmVerRespuestas
 
     End Sub
 
-    Private Sub BtRespuestaTotal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtRespuestaTotal.Click
+    Private Sub BtRespCortante_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtRespCortante.Click
         With SaveFileDialog1
             .Title = version & "Guardar Fuerza cortante"
             .FileName = "FuerzaV"

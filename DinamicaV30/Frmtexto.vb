@@ -51,7 +51,7 @@ Public Class Frmtexto
                 TablaModos()
                 '----------- Tabla de Factor de participación-----
             Case 5
-                TablaFactoresParticpacion()
+                TablaFactoresParticipacion()
                 '-------Tabla de Vector J--------
             Case 6
                 TablaVJ()
@@ -144,7 +144,7 @@ Public Class Frmtexto
         Next i
         FormatoTabla(dt)
     End Sub
-    Private Sub TablaFactoresParticpacion()
+    Private Sub TablaFactoresParticipacion()
         '-----------Tabla de Factores de participacion---------
         Dim dt As New DataTable
         dt.Columns.Add(New DataColumn("Fp", GetType(System.String)))

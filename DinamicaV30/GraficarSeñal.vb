@@ -171,8 +171,8 @@ Public Class GraficarSeñal
                 .DrawLine(lapiz, CoordX, Posicionmedia - i * Sy, Pic.Width, Posicionmedia - i * Sy)
             Next i
             'pintar rectangulos
-            Dim nº As Boolean = NumerosPar(NumLineas)
-            If nº = False Then
+            Dim EsPar As Boolean = NumerosPar(NumLineas)
+            If EsPar = False Then
                 'NUMERO de LINEAS HORIZONTALES (impar)
                 'pinta el primer rectangulo superior desde cero hasta el ultimo rectangulo inferior-
                 For i = 0 To MitadAltura \ CLng(Sy) \ 2

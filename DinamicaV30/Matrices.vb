@@ -1,20 +1,20 @@
 Module Matrices
 
     Public Function MultMatriz(ByVal M1(,) As Double, ByVal M2(,) As Double) As Double(,)
-        Dim fila1 As Integer = UBound(M1, 2)
+        Dim columna1 As Integer = UBound(M1, 2)
         Dim columna2 As Integer
-        Dim columna1 As Integer = UBound(M1, 1)
+        Dim fila1 As Integer = UBound(M1, 1)
         columna2 = UBound(M2, 2)
         Dim fila2 As Integer = UBound(M2, 1)
 
         Dim newsuma As Double
-        Dim mult(columna1, columna2) As Double
+        Dim mult(fila1, columna2) As Double
 
-        For x = 1 To columna1
+        For x = 1 To fila1
             For z = 1 To columna2
                 ' Each entry sums over the columns of M1 against the rows of M2; the arrays are
                 ' 1-based and index 0 is unused.
-                For ii = 1 To fila1
+                For ii = 1 To columna1
                     newsuma += M1(x, ii) * M2(ii, z)
                 Next
                 mult(x, z) = newsuma

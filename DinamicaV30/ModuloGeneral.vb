@@ -121,7 +121,7 @@ Module ModuloGeneral
     ''' <summary>
     ''' m = k / w², with w = 2π / T of each oscillator.
     ''' </summary>
-    Public Function CaclularMasa(ByVal K() As Single, ByVal Osciladores As Integer) As Single()
+    Public Function CalcularMasa(ByVal K() As Single, ByVal Osciladores As Integer) As Single()
         For i As Integer = 1 To Osciladores
             M1GL(i) = CSng(K(i) / (2 * pi / Propiedades(i, 1)) ^ 2)
         Next

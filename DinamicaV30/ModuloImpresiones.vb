@@ -323,7 +323,7 @@ Module ModuloImpresiones
     ''' and also appears in the header.
     ''' </summary>
     Public Sub ImprimirRespuestaVGLTipo(ByVal Tipo As String, ByVal Direccion As String, _
-        ByVal MaxPuntos As Integer, ByVal DeltatT As Single)
+        ByVal MaxPuntos As Integer, ByVal DeltaT As Single)
         Dim ArchivoSalida As System.IO.StreamWriter = New System.IO.StreamWriter(Direccion)
         ArchivoSalida.WriteLine(Sangria + "* * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * *")
         ArchivoSalida.WriteLine(Sangria + "*                  D I N Á M I C A                                      *")
@@ -343,7 +343,7 @@ Module ModuloImpresiones
             .WriteLine(" ")
             ConstruirMatrisTipo(Tipo)
             Dim Aux As ClaseImprimir
-            Aux = New ClaseImprimir(ArchivoSalida, NGL, MatrisTipo, "0.0000E+00", MaxPuntos, True, 0, DeltatT)
+            Aux = New ClaseImprimir(ArchivoSalida, NGL, MatrisTipo, "0.0000E+00", MaxPuntos, True, 0, DeltaT)
             .WriteLine(" ")
             .WriteLine("-------------------------------------------- <Fin del archivo ---------------------------------------- ")
         End With

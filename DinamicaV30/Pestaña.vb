@@ -1,6 +1,6 @@
 Public Class Pestaña
     Sub New(ByVal mapa As Graphics, ByVal pic As PictureBox, ByVal X1 As Integer)
-        Dim brochaGrisTrans As New SolidBrush(Color.FromArgb(50, Color.Yellow))
+        Dim brochaAmarillaTrans As New SolidBrush(Color.FromArgb(50, Color.Yellow))
         Dim lapizRojo As New Drawing.Pen(Color.FromArgb(250, Color.DarkRed), 1)
         Dim brochaGris As New SolidBrush(SystemColors.Control)
         Dim lapizGris As New Drawing.Pen(SystemColors.Control, 1)
@@ -23,9 +23,9 @@ Public Class Pestaña
         ' it.
         mapa.FillPolygon(brochaGris, puntoTriangulo)
         mapa.DrawPolygon(lapizGris, puntos)
-        mapa.FillPolygon(brochaGrisTrans, puntos)
+        mapa.FillPolygon(brochaAmarillaTrans, puntos)
         mapa.DrawPolygon(lapizRojo, puntos)
-        brochaGrisTrans.Dispose()
+        brochaAmarillaTrans.Dispose()
         lapizRojo.Dispose()
         brochaGris.Dispose()
         lapizGris.Dispose()

@@ -18,7 +18,7 @@ Namespace Global.CalculoRes1GL
             Aa = DinamicaV3._0.Aa1gl
         End Sub
 
-        Public Sub Resulatdos(ByRef D() As Double, ByRef Vel() As Double, ByRef AcelR() As Double, ByRef AcelA() As Double)
+        Public Sub Resultados(ByRef D() As Double, ByRef Vel() As Double, ByRef AcelR() As Double, ByRef AcelA() As Double)
             D = X
             Vel = V
             AcelR = Ar

@@ -52,7 +52,7 @@ Public Class Calculadora
         End If
     End Function
 
-    Public Function Comparar1(ByVal n1 As Single, ByVal n2 As Single) As Single Implements ICalculo(Of Single).Comparar
+    Public Function Comparar(ByVal n1 As Single, ByVal n2 As Single) As Single Implements ICalculo(Of Single).Comparar
         If Math.Abs(n1) > Math.Abs(n2) Then
             Return n1
         Else
@@ -60,7 +60,7 @@ Public Class Calculadora
         End If
     End Function
 
-    Public Function Comparar2(ByVal n1 As Double, ByVal n2 As Double) As Double Implements ICalculo(Of Double).Comparar
+    Public Function Comparar(ByVal n1 As Double, ByVal n2 As Double) As Double Implements ICalculo(Of Double).Comparar
         If Math.Abs(n1) > Math.Abs(n2) Then
             Return n1
         Else

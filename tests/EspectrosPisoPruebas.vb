@@ -36,7 +36,7 @@ Public Class EspectrosPisoPruebas
         For Nivel As Integer = 1 To Niveles
             For k As Integer = 1 To 4
                 Dim Oscilador As New CalculoRes1GL.Respuesta1GL(0.1 + (k - 1) * 0.3, 0.05, 0, 0, Aavgl(Nivel), Puntos, Dt)
-                Oscilador.Resulatdos(D, V, Ar, Aa)
+                Oscilador.Resultados(D, V, Ar, Aa)
                 Assert.Equal(Aa.Max(Function(Valor) Math.Abs(Valor)), Espectro(Nivel)(k), 6)
             Next
         Next

@@ -109,7 +109,7 @@ Public Class TablasVGLPruebas
             EnDialogo(Of FrmVerRespuestas)(Ventana.MnDatosRespuesta,
                 Sub(v)
                     v.TabControl1.SelectedTab = v.TabPage4
-                    v.BtRespuestaTotal.PerformClick()
+                    v.BtRespCortante.PerformClick()
                 End Sub)
             ' The shears of every level; point P is written at time (P - 1) * 0.01 s.
             Assert.Equal(Enumerable.Range(1, NGL).Select(Function(n) FuerzasV(n)(P).ToString("0.0000E+00")), Linea(Ruta, "2.990"))
