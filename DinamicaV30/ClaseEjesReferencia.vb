@@ -51,12 +51,8 @@ Public Class ClaseEjesReferencia
     ''' The text is drawn in bold black Arial 8, and (x1, y1) is its top-left corner.
     ''' </summary>
     Private Sub ValorPantalla(ByVal mapa As System.Drawing.Graphics, ByVal x1 As Single, ByVal y1 As Single, ByVal Texto As String)
-        Dim fnFont As New Font("Arial", 8)
         Dim fnBold As New Font("Arial", 8, FontStyle.Bold)
-        Dim btPlot As New SolidBrush(Color.Black)
         mapa.DrawString(Texto, fnBold, Brushes.Black, x1, y1)
-        fnFont.Dispose()
         fnBold.Dispose()
-        btPlot.Dispose()
     End Sub
 End Class

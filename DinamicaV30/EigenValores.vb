@@ -25,7 +25,7 @@ Module EigenValores
         ordena_eigenval(eigen)
         Return eigen
     End Function
-    '-------------------------------------------------------------------------------- lista
+    '--------------------------------------------------------------------------------
     Public Sub balanc(ByRef a(,) As Double)
         ' Balances rows against columns by similarity transforms. Scaling by powers of 2 changes
         ' only exponents, so no rounding error enters the matrix.
@@ -125,7 +125,7 @@ F1200:
             Next
         Loop While noconv = 1
     End Sub
-    '-------------------------------------------------------------------------------- lista
+    '--------------------------------------------------------------------------------
     Public Sub balanc900(ByVal Mi As Integer, ByVal ji As Integer, ByVal E() As Double, ByVal aa(,) As Double)
         Dim j As Integer, temp As Double
         Dim h As Integer
@@ -391,7 +391,6 @@ F3:
         ' Bubble sort in place, ascending, over indices 1..NGL. It repeats until a pass makes no
         ' swap.
         Dim i As Integer
-        Dim eigen As Double() = New Double(NGL) {}
         Dim aux1, aux2, counter As Double
 
         Do

@@ -40,13 +40,11 @@ Partial Public Class Frm1GL
     End Sub
 
     Private Sub cargardatos()
-        Dim contenido As Object
         For k As Integer = 1 To NUD.Value
             For s = 1 To 4
                 ' Grid columns 1 to 4 map to Propiedades columns 1 to 4 (T, Xhi, Xo, Vo); a cell
                 ' that is not numeric makes CDec throw.
-                contenido = DataGrid2.Item(s, k - 1).Value
-                Propiedades(k, s) = CDec(contenido)
+                Propiedades(k, s) = CDec(DataGrid2.Item(s, k - 1).Value)
             Next
         Next
     End Sub

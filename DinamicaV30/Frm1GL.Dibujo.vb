@@ -441,9 +441,7 @@ Partial Public Class Frm1GL
     End Sub
 
     Private Sub PictureBoxes_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Capa2PictureBox1.MouseMove, Capa2PictureBox2.MouseMove, Capa2PictureBox3.MouseMove, Capa2Carga.MouseMove
-        Dim sw As Boolean = True
-        ' Case sw is Case True. Independent axes are handled there, and linked axes under Case
-        ' False.
+        ' Independent axes are handled under Case True, and linked axes under Case False.
         Select Case MnEjesInd.Checked
             Case False
                 ' Linked axes keep following the mouse while any response plot is unanchored. The
@@ -451,7 +449,7 @@ Partial Public Class Frm1GL
                 If Not AnclarEjes(1) Or Not AnclarEjes(2) Or Not AnclarEjes(3) Then
                     ColocarEjes(e.X, e.Y, CInt(NUDGraficasAct.Value))
                 End If
-            Case sw
+            Case True
                 If sender Is Capa2Carga Then
                     If Not AnclarEjes(0) Then
                         ColocarEjesCarga(e.X, e.Y)
@@ -474,7 +472,6 @@ Partial Public Class Frm1GL
     End Sub
 
     Private Sub Picturebox_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Capa2PictureBox1.Click, Capa2PictureBox2.Click, Capa2PictureBox3.Click, Capa2Carga.Click
-        Dim sw As Boolean = True
         Select Case MnEjesInd.Checked
             Case False
                 ' Each anchor is toggled on its own. Anchors left different by independent mode
@@ -483,7 +480,7 @@ Partial Public Class Frm1GL
                     AnclarEjes(i) = Not AnclarEjes(i)
                 Next i
                 ColocarVBasal()
-            Case sw
+            Case True
                 For i = 0 To 3
                     ' Anchor index i goes with collection item i + 1.
                     If sender Is ColeccionEjesGraf(i + 1) Then

@@ -4,19 +4,9 @@ Imports System.Drawing.Color
 
 
 Imports DinamicaV3._0.ModuloGeneral
-Imports DinamicaV3._0.EventosRatonCapasEjes
-
-Imports DinamicaV3._0.Atencion
 
 Partial Public Class Frm1GL
     Inherits System.Windows.Forms.Form
-
-
-#Region "   DECLARACIONES   "
-
-    ' MENU DE OCULTOS EN ESPECTROS
-
-#End Region
 
 #Region "   PROGRAMACIÓN  ESPECTROS"
 
@@ -32,7 +22,7 @@ Partial Public Class Frm1GL
         Dim MaxAmplComb() As Double = New Double(3) {}
         PuntoEjeCarga(0) = Array.IndexOf(DatosGraficaSeñal, AmplitudMaxCarga)       ' Determinamos el indice del valor de tiempo máximo
         ' Slot 0 is the load graph; its labels sit near the bottom of AreaGrafica(0).
-        ColocarMaximo(DirectCast(Capa2Carga, PictureBox), PuntoEjeCarga(0), AmplitudMaxCarga, puntoCarga, New Point(5, AreaGrafica(0).Height - 15), 0)         ' para el enlace del EJE con el cursor con el punto máximo.
+        ColocarMaximo(Capa2Carga, PuntoEjeCarga(0), AmplitudMaxCarga, puntoCarga, New Point(5, AreaGrafica(0).Height - 15), 0)         ' para el enlace del EJE con el cursor con el punto máximo.
         For i = 1 To CInt(NUDGraficasAct.Value)
             ' RespMax is indexed by oscillator number and by response type, where the type is the
             ' combo index plus one.
@@ -51,7 +41,7 @@ Partial Public Class Frm1GL
         ' index × deltaT. Example: index 200, FacEscalaHoriz 0.5 and deltaT 0.01 give x = 100 and
         ' "t = 2.00". Y stays 0, so the cursor runs from the top edge.
         Dim SeñalCx As Integer = CInt(tiempo * FacEscalaHoriz)      ' posicion en pixels del punto máximo    
-        Dim SeñalCy As Integer = CInt(0)                                                                    ' posicion en pixels del punto máximo    
+        Dim SeñalCy As Integer = 0                                                                    ' posicion en pixels del punto máximo    
         Dim PuntoMaximo = New Point(SeñalCx, SeñalCy)
         ' Pins every axis as a side effect. ColocarVBasal draws only while AnclarEjes(1) is set.
         AnclarEjes(0) = True : AnclarEjes(1) = True : AnclarEjes(2) = True : AnclarEjes(3) = True
@@ -103,7 +93,7 @@ Partial Public Class Frm1GL
     ''' and type Grafica + 1.
     ''' </summary>
     Private Sub DibujoEjesEspectros(ByVal X As Double, ByVal pic As PictureBox, ByVal Grafica As Integer, ByVal Noscil As Integer, ByVal q As Integer)
-        Dim Y, P1, P2 As Single
+        Dim P1, P2 As Single
         Dim PuntoEje As PointF
         Dim INTeS As Single
         ' T is rounded to two decimals so that the cursor value and its label agree.
@@ -123,9 +113,8 @@ Partial Public Class Frm1GL
                 P1 = CSng(PuntosMax(Noscil)(Grafica + 1)(Trunc))
                 Dim p22 = CSng(PuntosMax(Noscil)(Grafica + 1)(Trunc + 1))
                 ' Linear interpolation between points Trunc and Trunc + 1. Continuing the example,
-                ' between T 0.10 and 0.15: Y = P1 + 0.02 × (p22 − P1)/0.05.
-                Y = P1 + (NumPuntoClick - INTeS) * (p22 - P1) / (P2 - INTeS)
-                P1 = Y
+                ' between T 0.10 and 0.15: P1 becomes P1 + 0.02 × (p22 − P1)/0.05.
+                P1 = P1 + (NumPuntoClick - INTeS) * (p22 - P1) / (P2 - INTeS)
             End If
         Else
             P1 = CSng(PuntosMax(Noscil)(Grafica + 1)(Trunc))
@@ -204,7 +193,7 @@ Partial Public Class Frm1GL
             ' Converts from pixels back to a sample index into the response series. CInt rounds to
             ' the nearest index.
             x = CInt(Me.EjeX(g) / Me.FacEscalaHoriz)
-            Dim M() As Single = CalcularMasa(ModuloGeneral.K1GL, NumOscil)
+            CalcularMasa(ModuloGeneral.K1GL, NumOscil)
             Me.CapaVbasal(g).Visible = True
             Dim objetaux As New ClaseDibujoVbasal1(Me.CapaVbasal(g), ModuloGeneral.M1GL(Noscil), ModuloGeneral.K1GL(Noscil), ModuloGeneral.Respuestas(Noscil * 5)(x))
         End If

@@ -140,7 +140,7 @@ Partial Public Class Frm1GL
                     'Intervalo
                     IntervaloT = FormEspectros.IntervaloDT
                     'Numero de puntos para el espectro
-                    PuntosEsp = CInt(FormEspectros.NumeroPuntos)
+                    PuntosEsp = FormEspectros.NumeroPuntos
                     ListaPuntosEsp = FormEspectros.ListPuntos
                     'Numero de oscilaciones para los cuales se va graficar el espectro de respuesta
                     NumEspectros = FormEspectros.BloquesEspectros

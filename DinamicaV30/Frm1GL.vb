@@ -1,10 +1,3 @@
-Imports DinamicaV3._0.PVCalc1GL
-Imports DinamicaV3._0.CalcSeñal
-Imports DinamicaV3._0.Multiplicador
-Imports DinamicaV3._0.CalculoEspectroV4
-Imports MaxValorSeñal.MaxAmplitudSeñal
-Imports DinamicaV3._0.ManipulacionArchivos
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Frm1GL
     Inherits System.Windows.Forms.Form

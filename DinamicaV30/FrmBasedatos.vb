@@ -459,7 +459,7 @@ Public Class FrmBasedatos
         Try
             ' Only used for the exception GetFileInfo raises on an invalid path; the result is
             ' discarded.
-            Dim Copia As FileInfo = My.Computer.FileSystem.GetFileInfo(PathCompleto + "\" + Nombre + ".txt")
+            My.Computer.FileSystem.GetFileInfo(PathCompleto + "\" + Nombre + ".txt")
             Return False
         Catch ex As Exception
             MsgBox("El nombre del registro no es válido", MsgBoxStyle.Exclamation, version)

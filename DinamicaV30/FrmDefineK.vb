@@ -50,7 +50,7 @@ Public Class FrmDefineK
             ' w = 2π/T and m = k/w². Example: T = 0.5 s gives w ≈ 12.57 rad/s; with k = 1000, m ≈
             ' 6.33.
             DW(i) = CSng(2 * pi / Propiedades(i, 1))
-            DM(i) = CSng(DK(i) / (DW(i) * DW(i)))
+            DM(i) = DK(i) / (DW(i) * DW(i))
         Next
     End Sub
 

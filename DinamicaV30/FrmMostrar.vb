@@ -43,8 +43,7 @@ Public Class FrmMostrar
         End If
     End Sub
     Private Sub CrearTablas(ByVal Opcion1 As Boolean, ByVal EspectroN As Integer)
-        Dim tipo, Opcion2, i, j, k, p, q As Integer
-        tipo = CbTipoGrafica.SelectedIndex + 1
+        Dim Opcion2, i, j, k, p, q As Integer
         Dim temp0 As New DataTable
         With DataGridView1
             .DataSource = Nothing

@@ -53,7 +53,7 @@ Public Class FrmMostrarValoresEsp
         ' PuntosMax.
         TipoEspc = CbTipoGrafica.SelectedIndex + 1
         'Definimos los títulos para las tabls
-        Dim iesp, j, IPunto, i As Integer
+        Dim iesp, IPunto As Integer
         DT = New DataTable
         'Actualizción de Tablas
         With DataGridView1

@@ -503,7 +503,6 @@ Partial Public Class FrmVGL
         ' Sample index to pixel and to time. Sample 200 with deltaT = 0.01 reads t = 2.00.
         Dim CoordenateX As Integer = CInt(tiempo * FacEscalaHoriz)
         Dim LineaReferencia As ClaseEjesReferencia
-        Dim CoordY As Integer = 0
         LineaReferencia = New ClaseEjesReferencia(pic, CoordenateX, "= " & Format(amplitud, "0.00 E00"), CoordXYup, "t = " & Format(tiempo * deltaT, "0.00"), CoordXYdown)
 
     End Sub

@@ -287,15 +287,13 @@ Partial Public Class FrmVGL
     End Sub
 
     Private Sub cargardatos()
-        Dim item As Object
         Dim colM As Integer
         Dim filas As Integer
         For filas = 1 To NUDGL.Value
             ' Grid column 0 holds the level number. Columns 1 to 6 map one-to-one onto
             ' PropiedadesVGL columns 1 to 6.
             For colM = 1 To 6
-                item = DataGridView1.Item(colM, filas - 1).Value
-                PropiedadesVGL(filas, colM) = CDbl(item)
+                PropiedadesVGL(filas, colM) = CDbl(DataGridView1.Item(colM, filas - 1).Value)
             Next
         Next
     End Sub

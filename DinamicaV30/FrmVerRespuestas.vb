@@ -129,7 +129,6 @@ Public Class FrmVerRespuestas
     Private Sub MostrarRespuestaTipo()
         Dim dt As New DataTable
         Dim I As Integer
-        Dim J As Integer
         ' The array runs from 0 to columnas, and index 0 is left unused.
         Dim Columna(columnas) As String
         Dim Tipo As Integer

@@ -164,7 +164,6 @@ Public Class Frmtexto
     End Sub
     '--------------------Metodo generales-----------------
     Private Sub FormatoTabla(ByVal Dt As DataTable)
-        Dim tableStyle As New DataGridTableStyle
         Dim Col As Integer
         '---Aqui le ponemos el formato que queramos para la tabla---
         With DataGridView1

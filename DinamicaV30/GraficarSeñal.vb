@@ -151,7 +151,7 @@ Public Class GraficarSeñal
     Private Sub dibujafondo(ByVal Pic As PictureBox, ByVal mapa As Graphics, ByVal Sx As Single, ByVal Sy As Single, ByVal CoordY As Integer)
         With mapa
             .FillRectangle(Brushes.Transparent, 0, 0, Pic.Width, Pic.Height)
-            .FillRectangle(Brushes.White, 53, 0, Pic.Width - 53, Pic.Height)
+            .FillRectangle(Brushes.White, CoordX, 0, Pic.Width - CoordX, Pic.Height)
             .FillRectangle(relleno, CoordX, CoordY, Pic.Width - CoordX, Pic.Height - CoordY)
             .DrawRectangle(Pens.Black, CoordX, CoordY, Pic.Width - (CoordX + 1), Pic.Height - (CoordY + 1))
             'dibuja las lineas verticales  --

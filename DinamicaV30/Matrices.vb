@@ -5,7 +5,6 @@ Module Matrices
         Dim columna2 As Integer
         Dim fila1 As Integer = UBound(M1, 1)
         columna2 = UBound(M2, 2)
-        Dim fila2 As Integer = UBound(M2, 1)
 
         Dim newsuma As Double
         Dim mult(fila1, columna2) As Double

@@ -265,8 +265,7 @@ Module ModuloImpresiones
         ' The text goes before the last dot anywhere in the path, so "salida.txt" with " Grado 2"
         ' gives "salida Grado 2.txt". With no dot, LastIndexOf returns -1 and Insert throws
         ' ArgumentOutOfRangeException, so the path must contain one.
-        TextoOriginal = TextoOriginal.Insert(i, InsertarTexto)
-        Return TextoOriginal
+        Return TextoOriginal.Insert(i, InsertarTexto)
     End Function
 
     Public Sub ImprimirSeñalUnica(ByVal Direccion As String, ByVal VectorDatos() As Double, _

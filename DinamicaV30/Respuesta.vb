@@ -109,12 +109,10 @@ Public Class Respuesta
         ' constante a3
         Dim divid As Double = amort * Omega + ((2 * amort ^ 2) - 1) / deltaT
         Dim multi As Double = (2 * amort / (deltaT * Omega))
-        Dim AuxExpre1 As Double = (((divid * S / OmegaD) + (1 + multi) * C) * E - multi) / (Omega ^ 2)
-        ctes.a3 = AuxExpre1
+        ctes.a3 = (((divid * S / OmegaD) + (1 + multi) * C) * E - multi) / (Omega ^ 2)
         ' constante a4
         Dim exp1 As Double = (((2 * amort ^ 2) - 1) * S / (OmegaD * deltaT))
-        Dim exp2 As Double = ((-exp1 - multi * C) * E - 1 + multi) / (Omega ^ 2)
-        ctes.a4 = exp2
+        ctes.a4 = ((-exp1 - multi * C) * E - 1 + multi) / (Omega ^ 2)
         ' constante b1
         ctes.b1 = -1 * E * S * Omega / Math.Sqrt(1 - amort ^ 2)
         ' constante b2
@@ -130,8 +128,7 @@ Public Class Respuesta
         Dim exp8 As Double = 1 / (Omega ^ 2 * deltaT)
         ctes.b3 = (Exp5 + (-exp6 + exp7) * C) * E + exp8
         ' constante b4
-        Dim exp9 As Double = (-1 + E * (amort * S / Math.Sqrt(1 - amort ^ 2) + C)) / (deltaT * Omega ^ 2)
-        ctes.b4 = exp9
+        ctes.b4 = (-1 + E * (amort * S / Math.Sqrt(1 - amort ^ 2) + C)) / (deltaT * Omega ^ 2)
     End Sub
 
     ' funcion que construye la respuesta a partir de las 8 constantes de 

@@ -1,7 +1,7 @@
 Imports DinamicaV3._0
 
 ''' <summary>
-''' J20: floor spectra of FrmVGL, from its graphs' menu Espectros de piso to the spectrum window
+''' Floor spectra of FrmVGL, from its graphs' menu Espectros de piso to the spectrum window
 ''' opened by a click on a mass. The periods are 0.1, 0.4, 0.7 and 1.0 s (the final 1.1 is not
 ''' reached by the interval 0.3).
 ''' </summary>
